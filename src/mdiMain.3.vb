@@ -1,0 +1,4 @@
+Partial Public Class mdiMain
+    Inherits Global.System.Windows.Forms.Form
+
+End Class
