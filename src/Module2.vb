@@ -117,6 +117,34 @@ Module Module2
     Public LoLevel As Double
     Public ZeroLevel As Double
     Public afgselectvalue As dlgSelectAFG
+
+    ''' <summary>
+    ''' Draws a grid of Divisions by Divisions over the EditLeft/EditTop/EditWidth/EditHeight window and
+    ''' the Wave points as steps into Canvas, then copies the bitmap onto G when one is given.
+    ''' </summary>
+    Public Sub DrawGridWave(ByVal Canvas As MyCanvas, ByVal G As Graphics, ByVal PixWidth As Integer, ByVal PixHeight As Integer, ByVal EditLeft As Double, ByVal EditTop As Double, ByVal EditWidth As Double, ByVal EditHeight As Double, ByVal Wave() As Double, ByVal BackColor As Color, ByVal Divisions As Integer)
+        Dim i As Integer, x As Double, y As Double
+        Dim pn As New Pen(GridPrimaryColor)
+        Canvas.CustomLeft = EditLeft - EditWidth * 0.05
+        Canvas.CustomTop = EditTop + EditHeight * 0.05
+        Canvas.CustomWidth = EditWidth * 1.1
+        Canvas.CustomHeight = -EditHeight * 1.1
+        Canvas.MyGraphic.Clear(BackColor)
+        Canvas.MyGraphic.FillRectangle(New SolidBrush(GridBackgroundColor), Canvas.CXtoPix(EditLeft), Canvas.CYtoPix(EditTop), Canvas.CWtoPix(EditWidth), Canvas.CHtoPix(EditHeight))
+        For i = 0 To Divisions
+            x = EditLeft + i * EditWidth / Divisions
+            y = EditTop - i * EditHeight / Divisions
+            Canvas.MyGraphic.DrawLine(pn, Canvas.CXtoPix(x), Canvas.CYtoPix(EditTop), Canvas.CXtoPix(x), Canvas.CYtoPix(EditTop - EditHeight))
+            Canvas.MyGraphic.DrawLine(pn, Canvas.CXtoPix(EditLeft), Canvas.CYtoPix(y), Canvas.CXtoPix(EditLeft + EditWidth), Canvas.CYtoPix(y))
+        Next
+        Dim Steps(Math.Min(UBound(Wave), CInt(EditWidth)) * 2 + 1) As PointF
+        For i = 0 To UBound(Steps) \ 2
+            Steps(i * 2) = New PointF(Canvas.CXtoPix(EditLeft + i), Canvas.CYtoPix(Wave(i)))
+            Steps(i * 2 + 1) = New PointF(Canvas.CXtoPix(EditLeft + i + 1), Canvas.CYtoPix(Wave(i)))
+        Next
+        Canvas.MyGraphic.DrawLines(Pens.Red, Steps)
+        If G IsNot Nothing Then G.DrawImage(Canvas.Mybmp, 0, 0)
+    End Sub
 End Module
 Public Class UndoRecord
     Public WavePoints() As Double
@@ -132,3 +160,20 @@ Public Class UndoRecord
         ReDim WavePoints(DefaultPoints)
     End Sub
 End Class
+
+''' <summary>
+''' The shapes of dlgWaveformSetting.cboWaveform, as its item indexes.
+''' </summary>
+Public Enum WaveForms
+    Sine = 0
+    Triangle
+    Square
+    Ramps
+    Sinc
+    ExpRise
+    ExpFall
+    NormalNoise
+    GaussianNoise
+    RayleighNoise
+    DCpulse
+End Enum

@@ -13,7 +13,7 @@ Partial Public Class mdiMain
   ''' <summary>
   ''' Selects English (True) or Chinese message text.
   ''' </summary>
-  Dim languageOK As Boolean = True
+  Public languageOK As Boolean = True
   Public PageMargin As New System.Drawing.Printing.Margins
   Public PageLandscape As Boolean = True
   ''' <summary>
@@ -245,12 +245,12 @@ Partial Public Class mdiMain
     My.Settings.SelectedInterface = SelectedInterface
     My.Settings.AFGGPIBName = AFGGPIBDescript
     My.Settings.AFGUSBName = AFGUSBDescript
-    Application.Exit()
   End Sub
 
   Private Sub mdiMain_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
     Me.Text = "Arbitrary Waveform Editing Software (Ver:" +
           My.Application.Info.Version.ToString + ")"
+    DefaultFormSize = Me.ClientSize
     ShowNewForm(Nothing, Nothing)
     FileFolder = My.Settings.ArbFileFolder
     ' Falls back to My Documents when the saved folder no longer exists.
@@ -271,7 +271,7 @@ Partial Public Class mdiMain
     AFGCOMPortName = My.Settings.AFGComPort
     AFGGPIBDescript = My.Settings.AFGGPIBName
     AFGUSBDescript = My.Settings.AFGUSBName
-    SelectedInterface = "USB"
+    SelectedInterface = My.Settings.SelectedInterface
     SetSelectedInterface(SelectedInterface)
     If SelectedInterface = "RS232" Then
       Dim i As Integer
