@@ -41,7 +41,7 @@ Partial Class dlgSelectAFG
         Me.ComboBox1.DisplayMember = "FGX-2005"
         Me.ComboBox1.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBox1.FormattingEnabled = True
-        Me.ComboBox1.Items.AddRange(New Object() {"FGX-2000(single)", "FGX-2000(double)"})
+        Me.ComboBox1.Items.AddRange(New Object() {"AFG3000(single)", "AFG3000(double)", "FGX-2000(single)", "FGX-2000(double)"})
         Me.ComboBox1.Location = New System.Drawing.Point(97, 27)
         Me.ComboBox1.Name = "ComboBox1"
         Me.ComboBox1.Size = New System.Drawing.Size(121, 20)

@@ -19,6 +19,17 @@ Namespace My
             End If
         End Sub
 
+        ''' <summary>
+        ''' Mono writes a value that still stands at its default as empty, so each value is set
+        ''' before saving.
+        ''' </summary>
+        Public Overrides Sub Save()
+            For Each Value As Global.System.Configuration.SettingsPropertyValue In PropertyValues
+                Me(Value.Name) = Value.PropertyValue
+            Next
+            MyBase.Save()
+        End Sub
+
         Public Shared ReadOnly Property [Default]() As MySettings
             Get
                 If Not addedHandler Then

@@ -1,0 +1,6 @@
+#!/usr/bin/env bash
+# Builds the program and starts it under Mono with its stand-ins.
+set -eu
+source "$(dirname "$0")/stubs/env.sh"
+dotnet build "$root/src/ARBWaveform.vbproj" -o "$out/app" -v q -nologo
+exec mono "$out/app/ARBWaveform.exe"

@@ -1,0 +1,84 @@
+''' <summary>Jobs 1 to 4: start, File > New, the Window menu, and the settings kept at exit.</summary>
+Public Class StartTests
+    <Fact>
+    Public Sub SelectAfgSetsLimitsAndOpensFirstWaveform()
+        Dim W = StartWith("AFG3000(single)", 2000)
+        Run(Sub()
+                Assert.Equal(1024 * 1024, DefaultPoints)
+                Assert.Equal(32767, DefaultVpp)
+                Assert.Equal(200, SampRateMax)
+                Assert.Equal("", SelectChannel)
+                Assert.StartsWith("AFG3000(SINGLE) Arbitrary", mdiMain.Text)
+                Assert.Equal("Wave Form 1", W.Text)
+                Assert.Equal(1999, W.EditWidth)
+                Assert.True(mdiMain.MenuStrip1.Enabled)
+            End Sub)
+        StartWith("FGX-2000(double)")
+        Run(Sub()
+                Assert.Equal(4096, DefaultPoints)
+                Assert.Equal(511, DefaultVpp)
+                Assert.Equal("SOUR1:", SelectChannel)
+                Assert.True(mdiMain.ImportAFGToolStripMenuItem.Enabled)
+                Assert.False(mdiMain.GPIBToolStripMenuItem.Enabled)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub FileNewOpensNextNumberedWindowThroughInitialParameters()
+        StartWith("AFG3000(double)")
+        Run(Sub() mdiMain.NewToolStripMenuItem.PerformClick())
+        WaitFor(Function() dlgSampleRate.Visible)
+        Run(Sub()
+                dlgSampleRate.nupdnHLength.Value = 100
+                dlgSampleRate.OK_Button.PerformClick()
+                Assert.Equal("Wave Form 2", ActiveForm1.Text)
+                Assert.Equal(99, ActiveForm1.EditWidth)
+                Assert.Equal(2, mdiMain.MdiChildren.Length)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub WindowMenuArrangesAndClosesWaveforms()
+        StartWith("AFG3000(single)")
+        Run(Sub() mdiMain.NewToolStripButton.PerformClick())
+        WaitFor(Function() dlgSampleRate.Visible)
+        Run(Sub()
+                dlgSampleRate.OK_Button.PerformClick()
+                Dim W = mdiMain.MdiChildren
+                mdiMain.TileVerticalToolStripMenuItem.PerformClick()
+                Assert.Equal(W(0).Top, W(1).Top)
+                Assert.NotEqual(W(0).Left, W(1).Left)
+                mdiMain.TileHorizontalToolStripMenuItem.PerformClick()
+                Assert.Equal(W(0).Left, W(1).Left)
+                Assert.NotEqual(W(0).Top, W(1).Top)
+                mdiMain.CascadeToolStripMenuItem.PerformClick()
+                mdiMain.ArrangeIconsToolStripMenuItem.PerformClick()
+                mdiMain.CloseAllToolStripMenuItem.PerformClick()
+                Assert.Empty(mdiMain.MdiChildren)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ClosingMainWindowKeepsFolderPortAndInterfaceForNextStart()
+        StartWith("AFG3000(single)")
+        Run(Sub()
+                mdiMain.GPIBToolStripMenuItem.PerformClick()
+                AFGCOMPortName = "/dev/ttyS7"
+                AFGGPIBDescript = "12"
+                mdiMain.Close()
+                ' What the program's shutdown does after the main window closes.
+                My.Settings.Save()
+                My.Settings.Reload()
+                AFGCOMPortName = "" : SelectedInterface = "" : AFGGPIBDescript = ""
+            End Sub)
+        StartWith("AFG3000(single)")
+        Run(Sub()
+                Assert.Equal("/dev/ttyS7", AFGCOMPortName)
+                Assert.Equal("12", AFGGPIBDescript)
+                Assert.Equal("GPIB", SelectedInterface)
+                Assert.True(mdiMain.GPIBToolStripMenuItem.Checked)
+                Assert.False(mdiMain.USBToolStripMenuItem.Checked)
+                Assert.Equal(My.Computer.FileSystem.SpecialDirectories.MyDocuments, My.Settings.ArbFileFolder)
+            End Sub)
+    End Sub
+End Class

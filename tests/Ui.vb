@@ -1,0 +1,107 @@
+Imports System.Threading
+
+''' <summary>
+''' Runs the program's forms on one thread with a message loop, as the program does, and lets the
+''' tests act on that thread and answer the dialogs it opens.
+''' </summary>
+Public Module Ui
+    Private Pump As Control
+
+    Private Sub Start()
+        If Pump IsNot Nothing Then Exit Sub
+        Dim Ready As New ManualResetEvent(False)
+        Dim T As New Thread(Sub()
+                                Pump = New Control()
+                                Pump.CreateControl()
+                                Dim H = Pump.Handle
+                                Ready.Set()
+                                Application.Run()
+                            End Sub)
+        T.SetApartmentState(ApartmentState.STA)
+        T.IsBackground = True
+        T.Start()
+        Ready.WaitOne()
+    End Sub
+
+    ''' <summary>Runs Action on the forms' thread and waits for it.</summary>
+    Public Sub Run(ByVal Action As Action)
+        Run(Function() As Object
+                Action()
+                Return Nothing
+            End Function)
+    End Sub
+
+    ''' <summary>
+    ''' The program's default form instances live in the call context, so the caller's context must
+    ''' not flow into the forms' thread.
+    ''' </summary>
+    Public Function Run(Of T)(ByVal Func As Func(Of T)) As T
+        Start()
+        Using ExecutionContext.SuppressFlow()
+            Return CType(Pump.Invoke(Func), T)
+        End Using
+    End Function
+
+    ''' <summary>Starts Action on the forms' thread without waiting: for actions that open a modal dialog.</summary>
+    Public Sub Post(ByVal Action As Action)
+        Start()
+        Using ExecutionContext.SuppressFlow()
+            Pump.BeginInvoke(Action)
+        End Using
+    End Sub
+
+    ''' <summary>Waits until Condition holds on the forms' thread.</summary>
+    Public Sub WaitFor(ByVal Condition As Func(Of Boolean), Optional ByVal Seconds As Integer = 20)
+        Dim Deadline = Date.Now.AddSeconds(Seconds)
+        Do Until Run(Condition)
+            If Date.Now > Deadline Then Throw New TimeoutException("Condition not met")
+            Thread.Sleep(50)
+        Loop
+    End Sub
+
+    ''' <summary>Waits for an open dialog whose type name or caption contains Name, and returns it.</summary>
+    Public Function Dialog(ByVal Name As String) As Form
+        Dim Found As Form = Nothing
+        WaitFor(Function()
+                    For Each F As Form In Application.OpenForms
+                        If F.Visible And (F.GetType.Name.Contains(Name) Or F.Text.Contains(Name)) Then Found = F : Return True
+                    Next
+                    Return False
+                End Function)
+        Return Found
+    End Function
+
+    ''' <summary>Answers the message box that is open, and returns its text.</summary>
+    Public Function Reply(ByVal Answer As DialogResult) As String
+        Dim Box = Dialog("MessageBox")
+        Return Run(Function()
+                       Dim Text = String.Join(" ", Box.Controls.Cast(Of Control).Select(Function(c) c.Text))
+                       Box.DialogResult = Answer
+                       Return Text
+                   End Function)
+    End Function
+
+    ''' <summary>
+    ''' Starts the program's main window as the program does, picks the model in Select AFG and
+    ''' the length in Initial parameter, and returns the first waveform window.
+    ''' </summary>
+    Public Function StartWith(ByVal Model As String, Optional ByVal Length As Integer = 4096) As Form1
+        If Run(Function() mdiMain.Visible) Then
+            Post(Sub() mdiMain.SelectAFGToolStripMenuItem.PerformClick())
+            Reply(DialogResult.Yes)
+        Else
+            Run(Sub() mdiMain.Show())
+        End If
+        WaitFor(Function() dlgSelectAFG.Visible)
+        Run(Sub()
+                dlgSelectAFG.ComboBox1.Text = Model
+                dlgSelectAFG.OK_Button1.PerformClick()
+            End Sub)
+        WaitFor(Function() dlgSampleRate.Visible)
+        Run(Sub()
+                dlgSampleRate.nupdnHLength.Value = Length
+                dlgSampleRate.OK_Button.PerformClick()
+            End Sub)
+        Return Run(Function() ActiveForm1)
+    End Function
+End Module
