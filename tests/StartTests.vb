@@ -58,6 +58,8 @@ Public Class StartTests
             End Sub)
     End Sub
 
+    Private ReadOnly Folder As Reflection.FieldInfo = GetType(mdiMain).GetField("FileFolder", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+
     <Fact>
     Public Sub ClosingMainWindowKeepsFolderPortAndInterfaceForNextStart()
         StartWith("AFG3000(single)")
@@ -65,6 +67,7 @@ Public Class StartTests
                 mdiMain.GPIBToolStripMenuItem.PerformClick()
                 AFGCOMPortName = "/dev/ttyS7"
                 AFGGPIBDescript = "12"
+                Folder.SetValue(mdiMain, IO.Path.GetTempPath())
                 mdiMain.Close()
                 ' What the program's shutdown does after the main window closes.
                 My.Settings.Save()
@@ -78,7 +81,7 @@ Public Class StartTests
                 Assert.Equal("GPIB", SelectedInterface)
                 Assert.True(mdiMain.GPIBToolStripMenuItem.Checked)
                 Assert.False(mdiMain.USBToolStripMenuItem.Checked)
-                Assert.Equal(My.Computer.FileSystem.SpecialDirectories.MyDocuments, My.Settings.ArbFileFolder)
+                Assert.Equal(IO.Path.GetTempPath(), Folder.GetValue(mdiMain))
             End Sub)
     End Sub
 End Class

@@ -75,11 +75,35 @@ Public Module Ui
     Public Function Reply(ByVal Answer As DialogResult) As String
         Dim Box = Dialog("MessageBox")
         Return Run(Function()
-                       Dim Text = String.Join(" ", Box.Controls.Cast(Of Control).Select(Function(c) c.Text))
+                       Dim Text = CStr(Box.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Box))
                        Box.DialogResult = Answer
                        Return Text
                    End Function)
     End Function
+
+    ''' <summary>Types FileName into the open or save dialog that is open and confirms it.</summary>
+    Public Sub ChooseFile(ByVal FileName As String)
+        Dim D = Dialog("DialogForm")
+        Run(Sub()
+                Dim Caption = D.Controls.OfType(Of Label).First(Function(l) l.Text = "File name:")
+                D.Controls.OfType(Of ComboBox).OrderBy(Function(c) Math.Abs(c.Top - Caption.Top)).First().Text = FileName
+                D.Controls.OfType(Of Button).First(Function(b) b.Text = "Open" Or b.Text = "Save").PerformClick()
+            End Sub)
+    End Sub
+
+    ''' <summary>Presses, drags and releases the left button over W, at points of its wave.</summary>
+    Public Sub Drag(ByVal W As Form1, ByVal X1 As Double, ByVal Y1 As Double, ByVal X2 As Double, ByVal Y2 As Double)
+        Run(Sub()
+                Dim Raise = Sub(Name As String, X As Double, Y As Double)
+                                GetType(Control).GetMethod(Name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(W,
+                                    {New MouseEventArgs(MouseButtons.Left, 1, W.MP.CXtoPix(X), W.MP.CYtoPix(Y), 0)})
+                            End Sub
+                Raise("OnMouseDown", X1, Y1)
+                Raise("OnMouseMove", (X1 + X2) / 2, (Y1 + Y2) / 2)
+                Raise("OnMouseMove", X2, Y2)
+                Raise("OnMouseUp", X2, Y2)
+            End Sub)
+    End Sub
 
     ''' <summary>
     ''' Starts the program's main window as the program does, picks the model in Select AFG and

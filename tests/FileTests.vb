@@ -1,0 +1,64 @@
+''' <summary>Jobs 5 to 7: File > Open, Save as, and printing.</summary>
+Public Class FileTests
+    Private ReadOnly Folder As String = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())).FullName
+
+    Private Function Curve(ByVal Name As String, ByVal Text As String) As String
+        Dim Path = IO.Path.Combine(Folder, Name)
+        IO.File.WriteAllText(Path, Text)
+        Return Path
+    End Function
+
+    <Fact>
+    Public Sub OpenCurveFileInNewWindowOrIntoActiveOne()
+        StartWith("FGX-2000(single)")
+        Dim File = Curve("three.csv", "Start:,0," & vbCrLf & "Length:,3," & vbCrLf & "Sample Rate:,1000000," & vbCrLf & "5," & vbCrLf & "-7," & vbCrLf & "9," & vbCrLf)
+        Post(Sub() mdiMain.OpenToolStripMenuItem.PerformClick())
+        ChooseFile(File)
+        Reply(DialogResult.Yes)
+        Run(Sub()
+                Assert.Equal("three.csv", ActiveForm1.Text)
+                Assert.Equal({5.0, -7, 9, 0}, ActiveForm1.Pts.Take(4))
+                Assert.Equal(2, ActiveForm1.EndPosition)
+                Assert.Equal(1000000.0, ActiveForm1.SampleRate)
+                ActiveForm1.InsertPosition = 1
+            End Sub)
+        Post(Sub() mdiMain.OpenToolStripButton.PerformClick())
+        ChooseFile(File)
+        Reply(DialogResult.No)
+        Run(Sub() Assert.Equal({5.0, 5, -7, 9, -7, 9}, ActiveForm1.Pts.Take(6)))
+    End Sub
+
+    <Fact>
+    Public Sub OpenWithoutLengthOrSampleRateIsFormatError()
+        StartWith("FGX-2000(single)")
+        For Each Content In {"Start:,0," & vbLf & "Sample Rate:,1000," & vbLf & "1,", "Start:,0," & vbLf & "Length:,1," & vbLf & "1,"}
+            Post(Sub() mdiMain.OpenToolStripMenuItem.PerformClick())
+            ChooseFile(Curve("bad.csv", Content))
+            Assert.Contains("File format error!", Reply(DialogResult.OK))
+        Next
+        Run(Sub() Assert.Equal(1, mdiMain.MdiChildren.Length))
+    End Sub
+
+    <Fact>
+    Public Sub SaveAsWritesWholeWaveOrSelectionThatOpensBack()
+        Dim W = StartWith("FGX-2000(single)")
+        Run(Sub()
+                W.InsertPosition = 0
+                W.PasteWave({1.0, 2, 3, 4}, True)
+            End Sub)
+        Post(Sub() mdiMain.SaveToolStripButton.PerformClick())
+        Dim Whole = IO.Path.Combine(Folder, "whole.csv")
+        ChooseFile(Whole)
+        Assert.Contains("The wave is saved to", Reply(DialogResult.OK))
+        Assert.Equal({"Start:,0,", "Length:,5,", "Sample Rate:,20000000,", "1,", "2,", "3,", "4,", "0,"}, IO.File.ReadAllLines(Whole))
+        Run(Sub()
+                Assert.Equal("whole.csv", W.Text)
+                W.SelectStartX = 1 : W.SelectEndX = 2
+            End Sub)
+        Post(Sub() mdiMain.SaveAsToolStripMenuItem.PerformClick())
+        Dim Part = IO.Path.Combine(Folder, "part.csv")
+        ChooseFile(Part)
+        Assert.Contains("length:2", Reply(DialogResult.OK))
+        Assert.Equal({"Length:,2,", "2,", "3,"}, IO.File.ReadAllLines(Part).Skip(1).Where(Function(l) Not l.StartsWith("Sample")))
+    End Sub
+End Class
