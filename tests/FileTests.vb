@@ -40,6 +40,28 @@ Public Class FileTests
     End Sub
 
     <Fact>
+    Public Sub PrintPutsActiveWaveformOnPdfPrinterAfterPreviewAndPageSetup()
+        StartWith("AFG3000(single)")
+        Post(Sub() mdiMain.PrintSetupToolStripMenuItem.PerformClick())
+        Dim Setup = Dialog("Page Setup")
+        Run(Sub() Setup.Controls.OfType(Of Button).First(Function(b) b.Text = "OK").PerformClick())
+        WaitFor(Function() mdiMain.PageLandscape)
+        Post(Sub() mdiMain.PrintPreviewToolStripMenuItem.PerformClick())
+        Dim Preview = Dialog("PrintPreviewDialog")
+        Run(Sub() Preview.Close())
+        Dim Pdfs = IO.Directory.CreateDirectory(IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF"))
+        Dim Before = Pdfs.GetFiles().Length
+        Post(Sub() mdiMain.PrintToolStripButton.PerformClick())
+        Dim Print = Dialog("DialogForm")
+        Run(Sub() Print.Controls.OfType(Of Button).First(Function(b) b.Text = "OK").PerformClick())
+        Dim Deadline = Date.Now.AddSeconds(60)
+        Do Until Pdfs.GetFiles("*.pdf").Length > Before Or Date.Now > Deadline
+            Threading.Thread.Sleep(500)
+        Loop
+        Assert.True(Pdfs.GetFiles("*.pdf").Length > Before, "no PDF printed")
+    End Sub
+
+    <Fact>
     Public Sub SaveAsWritesWholeWaveOrSelectionThatOpensBack()
         Dim W = StartWith("FGX-2000(single)")
         Run(Sub()
