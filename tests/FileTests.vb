@@ -50,15 +50,15 @@ Public Class FileTests
         Dim Preview = Dialog("PrintPreviewDialog")
         Run(Sub() Preview.Close())
         Dim Pdfs = IO.Directory.CreateDirectory(IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF"))
-        Dim Before = Pdfs.GetFiles().Length
+        Dim Before = Date.Now.AddSeconds(-1)
         Post(Sub() mdiMain.PrintToolStripButton.PerformClick())
         Dim Print = Dialog("DialogForm")
         Run(Sub() Print.Controls.OfType(Of Button).First(Function(b) b.Text = "OK").PerformClick())
         Dim Deadline = Date.Now.AddSeconds(60)
-        Do Until Pdfs.GetFiles("*.pdf").Length > Before Or Date.Now > Deadline
+        Do Until Pdfs.GetFiles("*.pdf").Any(Function(f) f.LastWriteTime > Before) Or Date.Now > Deadline
             Threading.Thread.Sleep(500)
         Loop
-        Assert.True(Pdfs.GetFiles("*.pdf").Length > Before, "no PDF printed")
+        Assert.True(Pdfs.GetFiles("*.pdf").Any(Function(f) f.LastWriteTime > Before), "no PDF printed")
     End Sub
 
     <Fact>
