@@ -202,7 +202,7 @@ Partial Public Class mdiMain
   End Sub
 
   Private Sub StatusBarToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles StatusBarToolStripMenuItem.Click
-    SelectedToolStrip.Visible = True
+    SelectedToolStrip.Visible = StatusBarToolStripMenuItem.Checked
   End Sub
 
   Private Sub CascadeToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CascadeToolStripMenuItem.Click

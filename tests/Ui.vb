@@ -94,9 +94,10 @@ Public Module Ui
     ''' <summary>Presses, drags and releases the left button over W, at points of its wave.</summary>
     Public Sub Drag(ByVal W As Form1, ByVal X1 As Double, ByVal Y1 As Double, ByVal X2 As Double, ByVal Y2 As Double)
         Run(Sub()
+                Dim Canvas = W.MP
                 Dim Raise = Sub(Name As String, X As Double, Y As Double)
                                 GetType(Control).GetMethod(Name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(W,
-                                    {New MouseEventArgs(MouseButtons.Left, 1, W.MP.CXtoPix(X), W.MP.CYtoPix(Y), 0)})
+                                    {New MouseEventArgs(MouseButtons.Left, 1, Canvas.CXtoPix(X), Canvas.CYtoPix(Y), 0)})
                             End Sub
                 Raise("OnMouseDown", X1, Y1)
                 Raise("OnMouseMove", (X1 + X2) / 2, (Y1 + Y2) / 2)
