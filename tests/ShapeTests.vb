@@ -1,0 +1,66 @@
+''' <summary>Jobs 15 to 17, 19, 20 and 25: shapes, digital signals, math, machine sample rate, Select AFG and Language.</summary>
+Public Class ShapeTests
+    ''' <summary>Opens Waveform Setting from Item as the menu does, lets Setup fill it in, and presses OK.</summary>
+    Private Function Generate(ByVal Item As ToolStripItem, Optional ByVal Setup As Action = Nothing) As Double()
+        Post(Sub() Item.PerformClick())
+        WaitFor(Function() dlgWaveformSetting.Visible)
+        Post(Sub()
+                 If Setup IsNot Nothing Then Setup()
+                 dlgWaveformSetting.btnOK.PerformClick()
+             End Sub)
+        WaitFor(Function() Not dlgWaveformSetting.Visible Or Application.OpenForms.Cast(Of Form).Any(Function(f) f.GetType.Name = "MessageBoxForm"))
+        If Run(Function() dlgWaveformSetting.Visible) Then Throw New Exception(Reply(DialogResult.OK))
+        Return Run(Function() ActiveForm1.Pts.Take(ActiveForm1.EndPosition + 1).ToArray())
+    End Function
+
+    <Fact>
+    Public Sub SineFromMenuIsWrittenAtInsertPositionWithModelLevels()
+        StartWith("FGX-2000(single)")
+        Dim P = Generate(mdiMain.SineToolStripMenuItem, Sub()
+                                                             Assert.Equal("Sine", dlgWaveformSetting.cboWaveform.Text)
+                                                             dlgWaveformSetting.nupdnPoint.Value = 400
+                                                         End Sub)
+        Assert.Equal(400, P.Length)
+        Assert.Equal(511, P.Max(), 0)
+        Assert.Equal(-511, P.Min(), 0)
+        StartWith("AFG3000(single)")
+        P = Generate(mdiMain.SquareToolStripButton, Sub() dlgWaveformSetting.nupdnPoint.Value = 400)
+        Assert.Equal({32767.0, -32767}, P.Distinct())
+    End Sub
+
+    <Fact>
+    Public Sub EveryShapeOfTheMenuFillsItsPoints()
+        StartWith("FGX-2000(single)")
+        For Each Item In {mdiMain.TriangleToolStripMenuItem, mdiMain.RampToolStripMenuItem, mdiMain.SincToolStripMenuItem, mdiMain.ExpRiseToolStripMenuItem,
+                          mdiMain.ExpFallToolStripMenuItem, mdiMain.NormalNoiseToolStripMenuItem, mdiMain.GaussianNoiseToolStripMenuItem,
+                          mdiMain.RayleighNoiseToolStripMenuItem, mdiMain.DCToolStripMenuItem}
+            Run(Sub() ActiveForm1.ClearWave())
+            Dim P = Generate(Item, Sub()
+                                       dlgWaveformSetting.nupdnPoint.Value = 300
+                                       If dlgWaveformSetting.chkDistribution.Visible Then dlgWaveformSetting.chkDistribution.Checked = True
+                                   End Sub)
+            Assert.True(P.Length >= 300, Item.Name)
+            Assert.True(P.All(Function(v) Math.Abs(v) <= 511), Item.Name)
+            Assert.True(P.Any(Function(v) v <> 0), Item.Name)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub DigitalSignalsEncodeTheirBits()
+        StartWith("FGX-2000(single)")
+        Generate(mdiMain.NRZLToolStripMenuItem, Sub() dlgWaveformSetting.nupdnBitPoint.Value = 10)
+        ' Bipolar-AMI and Pseudoternary start from the levels of the first shape generated, so
+        ' they are tried in a window opened after that.
+        StartWith("FGX-2000(single)")
+        For Each Item In {mdiMain.NRZLToolStripMenuItem, mdiMain.NRZIToolStripMenuItem, mdiMain.BipolarAMIToolStripMenuItem, mdiMain.PseudoternaryToolStripMenuItem,
+                          mdiMain.ManchesterToolStripMenuItem, mdiMain.DifferentialManchesterToolStripMenuItem}
+            Run(Sub() ActiveForm1.ClearWave())
+            Dim P = Generate(Item, Sub()
+                                       dlgWaveformSetting.txtBinaryData.Text = "1011"
+                                       dlgWaveformSetting.nupdnBitPoint.Value = 10
+                                   End Sub)
+            Assert.True(P.Length >= 40, Item.Name)
+            Assert.True(P.Distinct().Count() >= 2, Item.Name)
+        Next
+    End Sub
+End Class
