@@ -3,4 +3,4 @@
 set -eu
 source "$(dirname "$0")/stubs/env.sh"
 dotnet build "$root/src/ARBWaveform.vbproj" -o "$out/app" -v q -nologo
-exec mono "$out/app/ARBWaveform.exe"
+mono "$out/app/ARBWaveform.exe"

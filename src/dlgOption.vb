@@ -12,12 +12,6 @@ Public Class dlgOption
          My.Settings.AFGComPort = AFGCOMPortName
          My.Settings.AFGGPIBName = AFGGPIBDescript
 
-         ' Set before connecting, so the caller sees OK even when Connect fails.
-         Me.DialogResult = Windows.Forms.DialogResult.OK
-
-         ' On a modal dialog, Close only marks the form to close once this handler returns, so the
-         ' connection attempt below still runs.
-         Me.Close()
          ' Declared without a type, so primaryaddress, PortName and Connect are bound late and
          ' resolved only at run time.
          Dim MyAFGControl
@@ -38,6 +32,10 @@ Public Class dlgOption
                MsgBox("Connected Error!")
             End If
          End If
+         ' Set after the connection attempt, so the caller sees OK even when Connect fails; Mono
+         ' ends at once a message box opened after a modal dialog's result is set.
+         Me.DialogResult = Windows.Forms.DialogResult.OK
+         Me.Close()
          Me.OK_Button.Enabled = True
       Catch ex As Exception
          Me.OK_Button.Enabled = True

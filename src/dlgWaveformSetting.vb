@@ -1003,7 +1003,8 @@ Public Class dlgWaveformSetting
                 End If
                 TotalDataBits = (StartBit + DataBits + ParityBit) + StopBit
                 PointCount = TotalDataBits * CSng(nupdnBitPoint.Value)
-            ' For RS232 the frame length is recomputed by DrawGraphic at the end of this handler.
+            ' For RS232 the frame adds the start, parity and stop slots; DrawGraphic at the end of
+            ' this handler recomputes it only while the dialog is shown.
             Case "rs232"                            ' RS232
                 grpDigitalSignal.Visible = True
                 GroupBox1.Visible = False
@@ -1018,6 +1019,8 @@ Public Class dlgWaveformSetting
                 If CDbl(nupdnBitPoint.Value) * (Val(cboBits.Text) + StopBit + ParityBit) > DefaultPoints Then
                     nupdnBitPoint.Value = DefaultPoints / (Val(cboBits.Text) + StopBit + ParityBit)
                 End If
+                TotalDataBits = (StartBit + DataBits + ParityBit) + StopBit
+                PointCount = TotalDataBits * CSng(nupdnBitPoint.Value)
             Case "ramp"
                 Label7.Visible = True
                 SymmNum.Visible = True
@@ -1410,7 +1413,9 @@ exit_this:
         End If
     End Sub
 
-    Private Sub cboBits_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboBits.TextChanged
+    ' The bits, parity and stop-bit handlers also take SelectedIndexChanged, since Mono raises no
+    ' TextChanged when a drop-down list's selection changes.
+    Private Sub cboBits_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboBits.TextChanged, cboBits.SelectedIndexChanged
         ' DataBits is taken before the text is trimmed or padded to the new length.
         DataBits = Val(cboBits.Text)
         ValidatingBinaryData()
@@ -1422,7 +1427,7 @@ exit_this:
         End If
         DrawGraphic()
     End Sub
-    Private Sub cboParity_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboParity.TextChanged
+    Private Sub cboParity_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboParity.TextChanged, cboParity.SelectedIndexChanged
         ' Only ParityBit changes here; TotalDataBits is recomputed by DrawGraphic on the next
         ' draw.
         If Trim(LCase(cboParity.Text)) <> "none" Then
@@ -1435,7 +1440,7 @@ exit_this:
             nupdnBitPoint.Value = Fix(DefaultPoints / (Val(cboBits.Text) + StopBit + ParityBit + 1))
         End If
     End Sub
-    Private Sub cboStopBit_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboStopBit.TextChanged
+    Private Sub cboStopBit_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboStopBit.TextChanged, cboStopBit.SelectedIndexChanged
         StopBit = Val(cboStopBit.Text)
         If CDbl(nupdnBitPoint.Value) > DefaultPoints / (Val(cboBits.Text) + StopBit + ParityBit + 1) Then
             ChangeDigitalParameter = False

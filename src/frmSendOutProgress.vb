@@ -131,6 +131,11 @@ Public Class frmSendOutProgress
             panelSend.Visible = True
             panelImport.Visible = False
             Me.Text = ImportSendText & uLanguage & ")"
+            ' The range and memory address that the File menu chose for this send.
+            nupSendStartpoint.Value = 0
+            nupSendLength.Value = SendOutWaveStopPoint - SendOutWaveStartPoint + 1
+            nupSendStartpoint.Value = SendOutWaveStartPoint
+            nipSendMemory.Value = SendToMemoryAddress
 
         Else
             panelSend.Visible = False

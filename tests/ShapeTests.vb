@@ -63,4 +63,22 @@ Public Class ShapeTests
             Assert.True(P.Distinct().Count() >= 2, Item.Name)
         Next
     End Sub
+
+    <Fact>
+    Public Sub Rs232AfterAnotherCodeFramesStartDataParityAndStopBits()
+        StartWith("FGX-2000(single)")
+        Generate(mdiMain.NRZLToolStripMenuItem, Sub()
+                                                     dlgWaveformSetting.txtBinaryData.Text = "1011"
+                                                     dlgWaveformSetting.nupdnBitPoint.Value = 10
+                                                 End Sub)
+        Generate(mdiMain.NRZLToolStripMenuItem)
+        ' Start high, data from the right with 1 low, then stop low; even parity of three ones is low.
+        Dim Slots = Function(Wave As Double()) Enumerable.Range(0, Wave.Length \ 10).Select(Function(i) If(Wave(i * 10) > 0, "H", "L"))
+        Run(Sub() ActiveForm1.ClearWave())
+        Assert.Equal("HLLHLL", String.Concat(Slots(Generate(mdiMain.DigitalRS232ToolStripMenuItem))))
+        Run(Sub() ActiveForm1.ClearWave())
+        Dim P = Generate(mdiMain.DigitalRS232ToolStripMenuItem, Sub() dlgWaveformSetting.cboParity.Text = "Even")
+        Assert.Equal("HLLHLLL", String.Concat(Slots(P)))
+        Assert.Equal(70, P.Length)
+    End Sub
 End Class
