@@ -49,8 +49,9 @@ Public Class InstrumentTests
     End Function
 
     ''' <summary>
-    ''' Opens File > Sending to AFG on the active window and presses Send. Under Mono the same
-    ''' dialog shown again after a send does not close, so each send gets a new one.
+    ''' Opens File > Sending to AFG on the active window and presses Send. Under Mono a second send
+    ''' through the same dialog instance after a send to an AFG3000 does not finish, so each send
+    ''' gets a new instance.
     ''' </summary>
     Private Sub Send(Optional ByVal Check As Action = Nothing)
         Post(Sub() mdiMain.SendOutToolStripMenuItem.PerformClick())
