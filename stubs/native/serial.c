@@ -33,14 +33,15 @@ int ioctl(int fd, unsigned long request, ...)
 	if (r == 0 || errno != ENOTTY || fd < 0 || fd >= 4096)
 		return r;
 	int *bits = arg;
-	serial[fd] = 1;
 	switch (request) {
-	case TIOCMGET: *bits = lines[fd]; return 0;
-	case TIOCMSET: lines[fd] = *bits; return 0;
-	case TIOCMBIS: lines[fd] |= *bits; return 0;
-	case TIOCMBIC: lines[fd] &= ~*bits; return 0;
+	case TIOCMGET: *bits = lines[fd]; break;
+	case TIOCMSET: lines[fd] = *bits; break;
+	case TIOCMBIS: lines[fd] |= *bits; break;
+	case TIOCMBIC: lines[fd] &= ~*bits; break;
+	default: return r;
 	}
-	return r;
+	serial[fd] = 1;
+	return 0;
 }
 
 static int real_poll(struct pollfd *fds, nfds_t n, int timeout)
