@@ -47,8 +47,8 @@ Public Class Form1
     Public g As Graphics
     Public ShowSampleRae As Boolean = True
     Public ShowSelectAFG As Boolean = True
-    Public Bipolar_AMI_Last1Level As Double = LoLevel
-    Public Pseudoternary_Last0Level As Double = LoLevel
+    Public Bipolar_AMI_Last1Level As Double = -DefaultVpp
+    Public Pseudoternary_Last0Level As Double = -DefaultVpp
 
 #Region "Form Basic Operation"
     Private Sub Form1_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed

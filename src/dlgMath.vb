@@ -38,10 +38,11 @@ Public Class dlgMath
             End If
         Next
 
-        ' The selection is cut before the result is pasted over it, and undo is saved only after
+        ' The selection is cut and the result pasted at its start, and undo is saved only after
         ' both steps.
+        ActiveForm1.InsertPosition = ActiveForm1.SelectStartX
         ActiveForm1.CutWave(False)
-        ActiveForm1.PasteWaveOver(OperResult, False)
+        ActiveForm1.PasteWave(OperResult, False)
         ActiveForm1.SaveToUndo()
         ActiveForm1.RedrawForm(True)
 

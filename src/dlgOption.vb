@@ -53,6 +53,7 @@ Public Class dlgOption
       Dim Changed As Boolean = False
       Dim APPFlag As Boolean = False
 
+      cboGPIBDescript.Items.Clear()
       For I = 1 To 31
          cboGPIBDescript.Items.Add(I)
       Next

@@ -612,9 +612,7 @@ Public Class dlgWaveformSetting
                     Next ri
                 Case "bipolar-ami"               ' 雙極 AMI
                     ' The polarity of the last mark is kept on ActiveForm1 and written back after
-                    ' the loop, so the alternation carries on across separate insertions. If the
-                    ' stored value is neither HiLevel nor LoLevel, the Select below leaves it
-                    ' unchanged and marks use it as it is.
+                    ' the loop, so the alternation carries on across separate insertions.
                     v1 = ActiveForm1.Bipolar_AMI_Last1Level
                     If (DataBits - 1) * nupdnBitPoint.Value + (nupdnBitPoint.Value - 1) > UBound(Pts) Then Debug.Print("陣列範圍不足") : Exit Sub
                     ctext = StrReverse(txtBinaryData.Text)
@@ -1441,7 +1439,8 @@ exit_this:
         End If
     End Sub
     Private Sub cboStopBit_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboStopBit.TextChanged, cboStopBit.SelectedIndexChanged
-        StopBit = Val(cboStopBit.Text)
+        ' Only RS232 has stop slots; the other codes keep the StopBit 0 that the shape handler set.
+        If Trim(LCase(cboWaveform.Text)) = "rs232" Then StopBit = Val(cboStopBit.Text)
         If CDbl(nupdnBitPoint.Value) > DefaultPoints / (Val(cboBits.Text) + StopBit + ParityBit + 1) Then
             ChangeDigitalParameter = False
             nupdnBitPoint.Value = Fix(DefaultPoints / (Val(cboBits.Text) + StopBit + ParityBit + 1))

@@ -74,7 +74,7 @@ Public Class InstrumentTests
             End Sub)
         Assert.Equal("Connected Error!", Choose(Function() mdiMain.GPIBToolStripMenuItem, "2"))
         Assert.Equal("", Choose(Function() mdiMain.GPIBToolStripMenuItem, "1"))
-        Run(Sub() Assert.Equal(31, dlgOption.cboGPIBDescript.Items.Cast(Of Object).Distinct().Count()))
+        Run(Sub() Assert.Equal(31, dlgOption.cboGPIBDescript.Items.Count))
     End Sub
 
     <Fact>

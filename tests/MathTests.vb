@@ -14,28 +14,33 @@ Public Class MathTests
     <Fact>
     Public Sub MathOperatesOnSelectionWithMemoryOperandAndExpandsToFit()
         Dim W = StartWith("FGX-2000(single)", 100)
+        Dim SelectRange = Sub(First As Integer, Last As Integer)
+                              W.SelectStartX = First : W.SelectEndX = Last : W.SelectStartY = -100 : W.SelectEndY = 100
+                              W.InsertPosition = Last
+                              W.RedrawForm()
+                          End Sub
         Run(Sub()
                 W.InsertPosition = 0
-                W.PasteWave({-10.0, 20, -30, 40}, True)
-                W.SelectStartX = 0 : W.SelectEndX = 3 : W.SelectStartY = -100 : W.SelectEndY = 100
-                W.RedrawForm()
+                W.PasteWave(Enumerable.Repeat(100.0, 10).Concat(Enumerable.Repeat(-50.0, 10)).ToArray(), True)
+                SelectRange(5, 14)
             End Sub)
+        ' The result replaces the selection; the points outside it stay.
         Operate(mdiMain.AbsoluteToolStripMenuItem)
         Run(Sub()
-                Assert.Equal({10.0, 20, 30, 40}, W.Pts.Take(4))
-                W.SelectStartX = 0 : W.SelectEndX = 3 : W.SelectStartY = -100 : W.SelectEndY = 100
+                Assert.Equal({100.0, 100, 100, 100, 100, 100, 100, 100, 100, 100, 50, 50, 50, 50, 50, -50, -50, -50, -50, -50}, W.Pts.Take(20))
+                SelectRange(0, 1)
                 W.CopyWave()
+                SelectRange(9, 10)
             End Sub)
         Operate(mdiMain.AddToolStripMenuItem, Sub() dlgMath.btnFormMem.PerformClick())
         Run(Sub()
-                Assert.Equal({20.0, 40, 60, 80}, W.Pts.Take(4))
-                W.SelectStartX = 0 : W.SelectEndX = 3 : W.SelectStartY = -100 : W.SelectEndY = 100
+                Assert.Equal({100.0, 200, 150, 50, 50}, W.Pts.Skip(8).Take(5).ToArray())
+                SelectRange(8, 11)
             End Sub)
         Operate(mdiMain.MirrorToolStripMenuItem)
         Run(Sub()
-                Assert.Equal({80.0, 60, 40, 20}, W.Pts.Take(4))
+                Assert.Equal({100.0, 50, 150, 200, 100, 50, 50}, W.Pts.Skip(7).Take(7).ToArray())
                 mdiMain.ExpandToFitToolStripMenuItem.PerformClick()
-                Assert.Equal(511, W.Pts(0))
                 Assert.Equal(511, W.Pts.Max())
             End Sub)
     End Sub

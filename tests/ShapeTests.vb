@@ -48,19 +48,25 @@ Public Class ShapeTests
     <Fact>
     Public Sub DigitalSignalsEncodeTheirBits()
         StartWith("FGX-2000(single)")
-        Generate(mdiMain.NRZLToolStripMenuItem, Sub() dlgWaveformSetting.nupdnBitPoint.Value = 10)
-        ' Bipolar-AMI and Pseudoternary start from the levels of the first shape generated, so
-        ' they are tried in a window opened after that.
-        StartWith("FGX-2000(single)")
+        ' A first opening of the dialog: these codes have no start, parity or stop slots.
+        Run(Sub() dlgWaveformSetting.Dispose())
+        Dim P = Generate(mdiMain.NRZLToolStripMenuItem, Sub()
+                                                             dlgWaveformSetting.cboBits.Text = "8"
+                                                             dlgWaveformSetting.txtBinaryData.Text = "10110010"
+                                                             dlgWaveformSetting.nupdnBitPoint.Value = 300
+                                                         End Sub)
+        Assert.Equal(2400, P.Length)
         For Each Item In {mdiMain.NRZLToolStripMenuItem, mdiMain.NRZIToolStripMenuItem, mdiMain.BipolarAMIToolStripMenuItem, mdiMain.PseudoternaryToolStripMenuItem,
                           mdiMain.ManchesterToolStripMenuItem, mdiMain.DifferentialManchesterToolStripMenuItem}
             Run(Sub() ActiveForm1.ClearWave())
-            Dim P = Generate(Item, Sub()
-                                       dlgWaveformSetting.txtBinaryData.Text = "1011"
-                                       dlgWaveformSetting.nupdnBitPoint.Value = 10
-                                   End Sub)
-            Assert.True(P.Length >= 40, Item.Name)
-            Assert.True(P.Distinct().Count() >= 2, Item.Name)
+            P = Generate(Item, Sub()
+                                   dlgWaveformSetting.cboBits.Text = "4"
+                                   dlgWaveformSetting.txtBinaryData.Text = "1010"
+                                   dlgWaveformSetting.nupdnBitPoint.Value = 10
+                               End Sub)
+            Assert.Equal(40, P.Length)
+            ' Two marks of AMI (two zeros of Pseudoternary) alternate between the high and low levels.
+            Assert.Equal({-511.0, 511}, P.Where(Function(v) v <> 0).Distinct().OrderBy(Function(v) v))
         Next
     End Sub
 

@@ -74,11 +74,14 @@ Public Module Ui
     ''' <summary>Answers the message box that is open, and returns its text.</summary>
     Public Function Reply(ByVal Answer As DialogResult) As String
         Dim Box = Dialog("MessageBox")
-        Return Run(Function()
-                       Dim Text = CStr(Box.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Box))
-                       Box.DialogResult = Answer
-                       Return Text
-                   End Function)
+        Dim Text = Run(Function()
+                           Box.DialogResult = Answer
+                           Return CStr(Box.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Box))
+                       End Function)
+        ' Under Mono the box's modal loop can still run the next call before the program goes on
+        ' past MsgBox; it is hidden only once that loop has ended.
+        WaitFor(Function() Not Box.Visible)
+        Return Text
     End Function
 
     ''' <summary>Types FileName into the open or save dialog that is open and confirms it.</summary>
