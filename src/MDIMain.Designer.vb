@@ -1441,6 +1441,8 @@ Partial Class mdiMain
         '
         Me.SelectedXToolStripTextBox.Name = "SelectedXToolStripTextBox"
         Me.SelectedXToolStripTextBox.Size = New System.Drawing.Size(60, 25)
+        ' Mono sizes a tool strip's text box to its text; the minimum keeps the designed width.
+        Me.SelectedXToolStripTextBox.TextBox.MinimumSize = New System.Drawing.Size(60, 0)
         '
         'ToolStripSeparator21
         '
@@ -1459,6 +1461,7 @@ Partial Class mdiMain
         '
         Me.SelectedXLengthToolStripTextBox.Name = "SelectedXLengthToolStripTextBox"
         Me.SelectedXLengthToolStripTextBox.Size = New System.Drawing.Size(60, 25)
+        Me.SelectedXLengthToolStripTextBox.TextBox.MinimumSize = New System.Drawing.Size(60, 0)
         '
         'ToolStripSeparator19
         '
@@ -1477,6 +1480,7 @@ Partial Class mdiMain
         '
         Me.SelectedYToolStripTextBox.Name = "SelectedYToolStripTextBox"
         Me.SelectedYToolStripTextBox.Size = New System.Drawing.Size(50, 25)
+        Me.SelectedYToolStripTextBox.TextBox.MinimumSize = New System.Drawing.Size(50, 0)
         '
         'ToolStripSeparator20
         '
@@ -1495,6 +1499,7 @@ Partial Class mdiMain
         '
         Me.SelectedYStopToolStripTextBox.Name = "SelectedYStopToolStripTextBox"
         Me.SelectedYStopToolStripTextBox.Size = New System.Drawing.Size(50, 25)
+        Me.SelectedYStopToolStripTextBox.TextBox.MinimumSize = New System.Drawing.Size(50, 0)
         '
         'ViewToSelectedToolStripButton
         '
@@ -1540,6 +1545,7 @@ Partial Class mdiMain
         Me.GotoCursorToolStripTextBox.AutoSize = False
         Me.GotoCursorToolStripTextBox.Name = "GotoCursorToolStripTextBox"
         Me.GotoCursorToolStripTextBox.Size = New System.Drawing.Size(50, 25)
+        Me.GotoCursorToolStripTextBox.TextBox.MinimumSize = New System.Drawing.Size(50, 0)
         '
         'ToolStripLabel8
         '

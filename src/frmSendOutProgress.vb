@@ -131,7 +131,10 @@ Public Class frmSendOutProgress
             panelSend.Visible = True
             panelImport.Visible = False
             Me.Text = ImportSendText & uLanguage & ")"
-            ' The range and memory address that the File menu chose for this send.
+            ' The range and memory address that the File menu chose for this send. The length and
+            ' start of an earlier send are cleared first, since their handlers keep the sum within
+            ' DefaultPoints, which a model change may have lowered.
+            nupSendLength.Value = nupSendLength.Minimum
             nupSendStartpoint.Value = 0
             nupSendLength.Value = SendOutWaveStopPoint - SendOutWaveStartPoint + 1
             nupSendStartpoint.Value = SendOutWaveStartPoint

@@ -525,7 +525,7 @@ Partial Public Class mdiMain
   End Sub
 
 
-  Private Sub UndoToolStripButton_EnabledChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+  Private Sub UndoToolStripButton_EnabledChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles UndoToolStripButton.EnabledChanged
     If UndoToolStripButton.Enabled <> UndoToolStripMenuItem.Enabled Then UndoToolStripMenuItem.Enabled = UndoToolStripButton.Enabled
   End Sub
 
@@ -536,7 +536,7 @@ Partial Public Class mdiMain
   End Sub
 
 
-  Private Sub RedoToolStripButton_EnabledChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+  Private Sub RedoToolStripButton_EnabledChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RedoToolStripButton.EnabledChanged
     If RedoToolStripButton.Enabled <> RedoToolStripMenuItem.Enabled Then RedoToolStripMenuItem.Enabled = RedoToolStripButton.Enabled
   End Sub
 
@@ -575,6 +575,8 @@ Partial Public Class mdiMain
     Dim d As System.Windows.Forms.DialogResult = PrintDialog1.ShowDialog()
     ' Prints only when the dialog is confirmed and the chosen printer settings are valid.
     If d = System.Windows.Forms.DialogResult.OK And PrintDocument1.PrinterSettings.IsValid Then
+      ' The default controller of .NET; under Mono a preview leaves its own on the document.
+      PrintDocument1.PrintController = New PrintControllerWithStatusDialog(New Printing.StandardPrintController)
       PrintDocument1.Print()
     End If
   End Sub
@@ -597,13 +599,16 @@ Partial Public Class mdiMain
 
     Dim gr As Graphics = e.Graphics
 
-    gr.DrawImage(ActiveForm1.MP.Mybmp, dest_rect,
-        0, 0, bm_width, bm_height,
-        GraphicsUnit.Pixel)
+    ' The whole bitmap into dest_rect; Mono scales the source-rectangle overload in points, not
+    ' in the page's 1/100 inch.
+    gr.DrawImage(ActiveForm1.MP.Mybmp, dest_rect)
 
   End Sub
   Private Sub PrintPreviewToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PrintPreviewToolStripMenuItem.Click
     PrintPreviewDialog1.Document = PrintDocument1
+    ' Under Mono the preview keeps a status-dialog controller that a print left, and prints to
+    ' the printer instead of the preview.
+    PrintDocument1.PrintController = New Printing.StandardPrintController
     PrintPreviewDialog1.ShowDialog()
   End Sub
 

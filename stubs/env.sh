@@ -1,7 +1,8 @@
 # Sourced by start.sh and tests/run: builds the native stand-ins (stubs/native) and starts the
 # instrument stand-in (stubs/Instruments), and gives the program what it needs on this machine: a
-# display (Xvfb when there is none), the library path where Mono finds the stand-ins of the
-# Windows DLLs, and the serial-driver stand-in preloaded so ptys open as serial ports.
+# display (Xvfb with a window manager when there is none), the library path where Mono finds the
+# stand-ins of the Windows DLLs, and the serial-driver stand-in preloaded so ptys open as serial
+# ports.
 root=$(cd "$(dirname "${BASH_SOURCE[0]}")/.." && pwd)
 out=$root/out
 mkdir -p "$out/native"
@@ -13,6 +14,8 @@ if [ -z "${DISPLAY:-}" ]; then
   Xvfb :97 -screen 0 1280x1024x24 >/dev/null 2>&1 &
   export DISPLAY=:97
   sleep 1
+  # A window manager, so that the main window opens maximized as its designer sets.
+  openbox >/dev/null 2>&1 &
 fi
 dotnet build "$root/stubs/Instruments/Instruments.vbproj" -o "$out/instruments" -v q -nologo
 pkill -f instruments/Instruments.exe || true

@@ -46,9 +46,28 @@ Public Class FileTests
         Dim Setup = Dialog("Page Setup")
         Run(Sub() Setup.Controls.OfType(Of Button).First(Function(b) b.Text = "OK").PerformClick())
         WaitFor(Function() mdiMain.PageLandscape)
+        ' The whole bitmap, 1000 wide in 1/100 inch, ends left of the landscape page's right edge.
+        Using Page As New Bitmap(Printed())
+            Dim Right = Enumerable.Range(0, Page.Width).Last(Function(x) Enumerable.Range(0, Page.Height).Any(Function(y) Page.GetPixel(x, y).R < 250))
+            Assert.InRange(Right, Page.Width * 0.8, Page.Width * 0.9)
+        End Using
+        ' A preview after a print shows the page, and a print after a preview still reaches the printer.
         Post(Sub() mdiMain.PrintPreviewToolStripMenuItem.PerformClick())
         Dim Preview = Dialog("PrintPreviewDialog")
-        Run(Sub() Preview.Close())
+        Run(Sub()
+                Dim Control = CType(Preview, PrintPreviewDialog).PrintPreviewControl
+                Using Shown As New Bitmap(Control.Width, Control.Height)
+                    Control.DrawToBitmap(Shown, New Rectangle(0, 0, Shown.Width, Shown.Height))
+                    Assert.True(Enumerable.Range(0, Shown.Width * Shown.Height).Any(Function(i) Shown.GetPixel(i Mod Shown.Width, i \ Shown.Width).ToArgb() = Color.White.ToArgb()), "no page in the preview")
+                End Using
+                Preview.Close()
+            End Sub)
+        WaitFor(Function() Closed(Preview))
+        Printed()
+    End Sub
+
+    ''' <summary>Prints from File > Print and returns the printed page, rendered from the PDF that the printer wrote.</summary>
+    Private Function Printed() As String
         Dim Pdfs = IO.Directory.CreateDirectory(IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF"))
         Dim Before = Date.Now.AddSeconds(-1)
         Post(Sub() mdiMain.PrintToolStripButton.PerformClick())
@@ -58,8 +77,12 @@ Public Class FileTests
         Do Until Pdfs.GetFiles("*.pdf").Any(Function(f) f.LastWriteTime > Before) Or Date.Now > Deadline
             Threading.Thread.Sleep(500)
         Loop
-        Assert.True(Pdfs.GetFiles("*.pdf").Any(Function(f) f.LastWriteTime > Before), "no PDF printed")
-    End Sub
+        Dim Pdf = Pdfs.GetFiles("*.pdf").FirstOrDefault(Function(f) f.LastWriteTime > Before)
+        Assert.True(Pdf IsNot Nothing, "no PDF printed")
+        Dim Png = IO.Path.Combine(Folder, "page")
+        Process.Start("pdftoppm", "-r 20 -png -singlefile """ & Pdf.FullName & """ """ & Png & """").WaitForExit()
+        Return Png & ".png"
+    End Function
 
     <Fact>
     Public Sub SaveAsWritesWholeWaveOrSelectionThatOpensBack()

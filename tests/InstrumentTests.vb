@@ -41,25 +41,20 @@ Public Class InstrumentTests
                  If [Interface]() Is mdiMain.GPIBToolStripMenuItem Then dlgOption.cboGPIBDescript.Text = Port Else dlgOption.cboComPort.Text = Port
                  dlgOption.OK_Button.PerformClick()
              End Sub)
-        WaitFor(Function() Not dlgOption.Visible Or Application.OpenForms.Cast(Of Form).Any(Function(f) f.GetType.Name = "MessageBoxForm"))
+        WaitFor(Function() Closed(dlgOption) Or Application.OpenForms.Cast(Of Form).Any(Function(f) f.GetType.Name = "MessageBoxForm"))
         Dim Message = ""
-        If Run(Function() dlgOption.Visible) Then Message = Reply(DialogResult.OK)
-        WaitFor(Function() Not dlgOption.Visible)
+        If Run(Function() Not Closed(dlgOption)) Then Message = Reply(DialogResult.OK)
+        WaitFor(Function() Closed(dlgOption))
         Return Message
     End Function
 
-    ''' <summary>
-    ''' Opens File > Sending to AFG on the active window and presses Send. Under Mono a second send
-    ''' through the same dialog instance after a send to an AFG3000 does not finish, so each send
-    ''' gets a new instance.
-    ''' </summary>
+    ''' <summary>Opens File > Sending to AFG on the active window and presses Send.</summary>
     Private Sub Send(Optional ByVal Check As Action = Nothing)
         Post(Sub() mdiMain.SendOutToolStripMenuItem.PerformClick())
         WaitFor(Function() frmSendOutProgress.Visible)
         If Check IsNot Nothing Then Run(Check)
         Post(Sub() frmSendOutProgress.btnSend.PerformClick())
-        WaitFor(Function() Not frmSendOutProgress.Visible)
-        Run(Sub() frmSendOutProgress.Dispose())
+        WaitFor(Function() Closed(frmSendOutProgress))
     End Sub
 
     <Fact>
@@ -88,7 +83,7 @@ Public Class InstrumentTests
                 dlgSetDUTSampleRate.nupdnSamplerate.Value = 2.5D
                 dlgSetDUTSampleRate.OK_Button.PerformClick()
             End Sub)
-        WaitFor(Function() Not dlgSetDUTSampleRate.Visible)
+        WaitFor(Function() Closed(dlgSetDUTSampleRate))
         Assert.Equal("2500000", Encoding.ASCII.GetString(Afg("ARB:RATE?", 7)))
         Run(Sub() Assert.Equal(2500000, W.SampleRate))
     End Sub
@@ -167,7 +162,7 @@ Public Class InstrumentTests
                  frmSendOutProgress.nupLength.Value = 50
                  frmSendOutProgress.btnImport.PerformClick()
              End Sub)
-        WaitFor(Function() Not frmSendOutProgress.Visible)
+        WaitFor(Function() Closed(frmSendOutProgress))
         Run(Sub()
                 Assert.Equal(Enumerable.Range(10, 50).Select(Function(i) CDbl(250 - i * 7)), W.Pts.Take(50))
                 Assert.Equal(49, W.EndPosition)

@@ -8,7 +8,7 @@ Public Class MathTests
                 dlgMath.Refresh()
                 dlgMath.OK_Button.PerformClick()
             End Sub)
-        WaitFor(Function() Not dlgMath.Visible)
+        WaitFor(Function() Closed(dlgMath))
     End Sub
 
     <Fact>

@@ -59,6 +59,14 @@ Public Module Ui
         Loop
     End Sub
 
+    ''' <summary>
+    ''' True once Dialog is hidden and its modal loop has ended: under Mono that loop still runs
+    ''' the next calls for a while after the dialog is hidden, before the program goes on.
+    ''' </summary>
+    Public Function Closed(ByVal Dialog As Form) As Boolean
+        Return Not Dialog.Visible And Not Dialog.Modal
+    End Function
+
     ''' <summary>Waits for an open dialog whose type name or caption contains Name, and returns it.</summary>
     Public Function Dialog(ByVal Name As String) As Form
         Dim Found As Form = Nothing
@@ -78,9 +86,7 @@ Public Module Ui
                            Box.DialogResult = Answer
                            Return CStr(Box.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Box))
                        End Function)
-        ' Under Mono the box's modal loop can still run the next call before the program goes on
-        ' past MsgBox; it is hidden only once that loop has ended.
-        WaitFor(Function() Not Box.Visible)
+        WaitFor(Function() Closed(Box))
         Return Text
     End Function
 
