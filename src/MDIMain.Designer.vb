@@ -1441,8 +1441,9 @@ Partial Class mdiMain
         '
         Me.SelectedXToolStripTextBox.Name = "SelectedXToolStripTextBox"
         Me.SelectedXToolStripTextBox.Size = New System.Drawing.Size(60, 25)
-        ' Mono sizes a tool strip's text box to its text; the minimum keeps the designed width.
+        ' Mono sizes a tool strip's text box to its text; the limits keep the designed width.
         Me.SelectedXToolStripTextBox.TextBox.MinimumSize = New System.Drawing.Size(60, 0)
+        Me.SelectedXToolStripTextBox.TextBox.MaximumSize = New System.Drawing.Size(60, 0)
         '
         'ToolStripSeparator21
         '
@@ -1462,6 +1463,7 @@ Partial Class mdiMain
         Me.SelectedXLengthToolStripTextBox.Name = "SelectedXLengthToolStripTextBox"
         Me.SelectedXLengthToolStripTextBox.Size = New System.Drawing.Size(60, 25)
         Me.SelectedXLengthToolStripTextBox.TextBox.MinimumSize = New System.Drawing.Size(60, 0)
+        Me.SelectedXLengthToolStripTextBox.TextBox.MaximumSize = New System.Drawing.Size(60, 0)
         '
         'ToolStripSeparator19
         '
@@ -1481,6 +1483,7 @@ Partial Class mdiMain
         Me.SelectedYToolStripTextBox.Name = "SelectedYToolStripTextBox"
         Me.SelectedYToolStripTextBox.Size = New System.Drawing.Size(50, 25)
         Me.SelectedYToolStripTextBox.TextBox.MinimumSize = New System.Drawing.Size(50, 0)
+        Me.SelectedYToolStripTextBox.TextBox.MaximumSize = New System.Drawing.Size(50, 0)
         '
         'ToolStripSeparator20
         '
@@ -1500,6 +1503,7 @@ Partial Class mdiMain
         Me.SelectedYStopToolStripTextBox.Name = "SelectedYStopToolStripTextBox"
         Me.SelectedYStopToolStripTextBox.Size = New System.Drawing.Size(50, 25)
         Me.SelectedYStopToolStripTextBox.TextBox.MinimumSize = New System.Drawing.Size(50, 0)
+        Me.SelectedYStopToolStripTextBox.TextBox.MaximumSize = New System.Drawing.Size(50, 0)
         '
         'ViewToSelectedToolStripButton
         '
@@ -1546,6 +1550,7 @@ Partial Class mdiMain
         Me.GotoCursorToolStripTextBox.Name = "GotoCursorToolStripTextBox"
         Me.GotoCursorToolStripTextBox.Size = New System.Drawing.Size(50, 25)
         Me.GotoCursorToolStripTextBox.TextBox.MinimumSize = New System.Drawing.Size(50, 0)
+        Me.GotoCursorToolStripTextBox.TextBox.MaximumSize = New System.Drawing.Size(50, 0)
         '
         'ToolStripLabel8
         '
