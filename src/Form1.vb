@@ -71,6 +71,16 @@ Public Class Form1
 
     End Sub
 
+    ''' <summary>
+    ''' Mono raises no Deactivate for a window left while the focus is in the main window (its
+    ''' status strip), and then no Activated when that window is brought forward again; it still
+    ''' gets the focus, so the activation is done here. A window being added gets the focus before
+    ''' it is shown and loaded, so only the window on top is activated.
+    ''' </summary>
+    Private Sub Form1_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.GotFocus
+        If ActiveForm1 IsNot Me And mdiMain.ActiveMdiChild Is Me Then Form1_Activated(sender, e)
+    End Sub
+
     Private Sub Form1_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
     End Sub
 

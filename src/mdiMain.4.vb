@@ -44,8 +44,10 @@ Partial Public Class mdiMain
     TopTSPanel.Join(EditToolStrip)
     Me.Controls.Add(TopTSPanel)
     ' The menu strip is added after the tool strip panel so that it docks outermost, above the
-    ' tool strips.
+    ' tool strips. Mono's Add leaves a control that is already there in place, where .NET sends it
+    ' to the back, so it is sent there.
     Me.Controls.Add(MenuStrip1)
+    MenuStrip1.SendToBack()
   End Sub
 
   Sub ShowNewForm(ByVal sender As Object, ByVal e As System.EventArgs) Handles NewToolStripMenuItem.Click, NewToolStripButton.Click

@@ -234,15 +234,18 @@ Partial Public Class mdiMain
 
     End Sub
 
-    Private Sub mdiMain_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+    Private Sub mdiMain_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown, Me.Resize
         ' Toolbars are placed left to right with 5 pixel gaps, each after the previous one's
         ' width, so this order must be kept. A File toolbar 100 wide puts the Edit toolbar at X
-        ' 105.
+        ' 105. Placed again after each resize: Mono's tool strip panel then puts each strip back
+        ' in a row of its own (it ignores where Join puts a strip).
         FileToolStrip.Location = New Point(0, 0)
         EditToolStrip.Location = New Point(FileToolStrip.Size.Width + 5, 0)
         ToolStrip1.Location = New Point(EditToolStrip.Location.X + EditToolStrip.Size.Width + 5, 0)
         WaveFormToolsToolStrip.Location = New Point(ToolStrip1.Location.X + ToolStrip1.Size.Width + 5, 0)
+    End Sub
 
+    Private Sub mdiMain_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         PageSetupDialog1.Document = PrintDocument1
         PageSetupDialog1.PageSettings.Landscape = True
 

@@ -26,7 +26,7 @@ Public Class StartTests
     <Fact>
     Public Sub FileNewOpensNextNumberedWindowThroughInitialParameters()
         StartWith("AFG3000(double)")
-        Run(Sub() mdiMain.NewToolStripMenuItem.PerformClick())
+        Press(Function() mdiMain.NewToolStripButton)
         WaitFor(Function() dlgSampleRate.Visible)
         Run(Sub()
                 dlgSampleRate.nupdnHLength.Value = 100
@@ -38,12 +38,26 @@ Public Class StartTests
     End Sub
 
     <Fact>
-    Public Sub WindowMenuArrangesAndClosesWaveforms()
+    Public Sub WindowMenuSwitchesArrangesAndClosesWaveforms()
         StartWith("AFG3000(single)")
-        Run(Sub() mdiMain.NewToolStripButton.PerformClick())
+        Run(Sub() mdiMain.NewToolStripMenuItem.PerformClick())
         WaitFor(Function() dlgSampleRate.Visible)
         Run(Sub()
+                dlgSampleRate.nupdnHLength.Value = 2000
                 dlgSampleRate.OK_Button.PerformClick()
+            End Sub)
+        ' After typing into the status strip, each window brought forward through the Window
+        ' menu's list becomes the one that the edits act on.
+        TypeInto("GotoCursorToolStripTextBox", "100" & vbCr)
+        For Each Name In {"Wave Form 1", "Wave Form 2"}
+            Run(Sub()
+                    mdiMain.WindowsMenu.ShowDropDown()
+                    mdiMain.WindowsMenu.DropDownItems.Cast(Of ToolStripItem).First(Function(Item) Item.Text.EndsWith(Name)).PerformClick()
+                    Assert.Equal(Name, mdiMain.ActiveFormToolStripLabel.Text)
+                    Assert.Same(mdiMain.ActiveMdiChild, ActiveForm1)
+                End Sub)
+        Next
+        Run(Sub()
                 Dim W = mdiMain.MdiChildren
                 mdiMain.TileVerticalToolStripMenuItem.PerformClick()
                 Assert.Equal(W(0).Top, W(1).Top)

@@ -100,6 +100,44 @@ Public Module Ui
             End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Clicks the main window's tool strip button Item where it shows, as a user does: the button
+    ''' must be what lies at its centre, neither covered nor outside the part of its panel on
+    ''' screen. Does not wait for the click, which may open a dialog.
+    ''' </summary>
+    Public Sub Press(ByVal Item As Func(Of ToolStripItem))
+        Run(Sub()
+                Dim Button = Item()
+                Dim At = New Point(Button.Bounds.Left + Button.Width \ 2, Button.Bounds.Top + Button.Height \ 2)
+                Dim Found As Control = Button.Owner
+                Do Until Found Is mdiMain
+                    At.Offset(Found.Location)
+                    Found = Found.Parent
+                Loop
+                Do While Found.GetChildAtPoint(At, GetChildAtPointSkip.Invisible) IsNot Nothing
+                    Found = Found.GetChildAtPoint(At, GetChildAtPointSkip.Invisible)
+                    At.Offset(-Found.Left, -Found.Top)
+                Loop
+                Assert.Same(Button.Owner, Found)
+                Assert.Same(Button, Button.Owner.GetItemAt(At))
+            End Sub)
+        Post(Sub() Item().PerformClick())
+    End Sub
+
+    ''' <summary>Clicks 20 px into the status strip's box Name, as a user does, and types Keys over its text.</summary>
+    Public Sub TypeInto(ByVal Name As String, ByVal Keys As String)
+        Run(Sub()
+                Dim Box = mdiMain.SelectedToolStrip.Items(Name)
+                Dim Field = mdiMain.SelectedToolStrip.GetChildAtPoint(New Point(Box.Bounds.Left + 20, Box.Bounds.Top + Box.Bounds.Height \ 2))
+                Assert.Same(CType(Box, ToolStripTextBox).Control, Field)
+                Field.Focus()
+                CType(Field, TextBox).SelectAll()
+                For Each Key In Keys
+                    GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Field, {Message.Create(Field.Handle, &H102, New IntPtr(AscW(Key)), IntPtr.Zero)})
+                Next
+            End Sub)
+    End Sub
+
     ''' <summary>Presses, drags and releases the left button over W, at points of its wave.</summary>
     Public Sub Drag(ByVal W As Form1, ByVal X1 As Double, ByVal Y1 As Double, ByVal X2 As Double, ByVal Y2 As Double)
         Run(Sub()
