@@ -321,6 +321,9 @@ Public Class dlgMath
         dlgWaveformSetting.cboWaveform.SelectedIndex = 0
         ' The standard-waveform dialog is preset to Oper1's point count.
         dlgWaveformSetting.nupdnPoint.Value = UBound(Oper1, 1) + 1
+        ' Cleared while the dialog is open: under Mono this dialog repaints while Waveform Setting
+        ' closes, and Oper2MathSize would copy the previous operand over the new Oper2.
+        Oper2Temp = Nothing
         dlgWaveformSetting.ShowDialog(Me)
 
         ' Oper2Temp keeps the unresampled copy that Oper2MathSize works from.

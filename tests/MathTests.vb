@@ -38,8 +38,31 @@ Public Class MathTests
                 SelectRange(8, 11)
             End Sub)
         Operate(mdiMain.MirrorToolStripMenuItem)
+        Run(Sub() Assert.Equal({100.0, 50, 150, 200, 100, 50, 50}, W.Pts.Skip(7).Take(7).ToArray()))
+        ' A Standard operand, twice: each time the DC level just set in Waveform Setting is the
+        ' one shown and subtracted, also when Math repaints as Waveform Setting closes over it.
+        For Each Level In {50, 100}
+            Run(Sub() SelectRange(7, 8))
+            Post(Sub() mdiMain.SubtractToolStripMenuItem.PerformClick())
+            WaitFor(Function() dlgMath.Visible)
+            Post(Sub() dlgMath.btnFromStd.PerformClick())
+            WaitFor(Function() dlgWaveformSetting.Visible)
+            Run(Sub()
+                    dlgWaveformSetting.cboWaveform.Text = "DC"
+                    dlgWaveformSetting.nupdnLevelLo.Value = Level
+                    dlgWaveformSetting.btnOK.PerformClick()
+                    dlgMath.Refresh()
+                End Sub)
+            WaitFor(Function() Closed(dlgWaveformSetting))
+            Run(Sub()
+                    dlgMath.Refresh()
+                    Assert.Equal({CDbl(Level), Level}, dlgMath.Oper2)
+                    dlgMath.OK_Button.PerformClick()
+                End Sub)
+            WaitFor(Function() Closed(dlgMath))
+        Next
         Run(Sub()
-                Assert.Equal({100.0, 50, 150, 200, 100, 50, 50}, W.Pts.Skip(7).Take(7).ToArray())
+                Assert.Equal({-50.0, -100}, W.Pts.Skip(7).Take(2).ToArray())
                 mdiMain.ExpandToFitToolStripMenuItem.PerformClick()
                 Assert.Equal(511, W.Pts.Max())
             End Sub)
