@@ -41,9 +41,7 @@ Public Class InstrumentTests
                  If [Interface]() Is mdiMain.GPIBToolStripMenuItem Then dlgOption.cboGPIBDescript.Text = Port Else dlgOption.cboComPort.Text = Port
                  dlgOption.OK_Button.PerformClick()
              End Sub)
-        WaitFor(Function() Closed(dlgOption) Or Application.OpenForms.Cast(Of Form).Any(Function(f) f.GetType.Name = "MessageBoxForm"))
-        Dim Message = ""
-        If Run(Function() Not Closed(dlgOption)) Then Message = Reply(DialogResult.OK)
+        Dim Message = If(Settle(Function() dlgOption), "")
         WaitFor(Function() Closed(dlgOption))
         Return Message
     End Function
@@ -183,7 +181,7 @@ Public Class InstrumentTests
         WaitFor(Function() frmGDS.Visible)
         Post(Sub()
                  frmGDS.cboPort.Text = "AUTO"
-                 GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frmGDS.chkConnect, {EventArgs.Empty})
+                 Raise(frmGDS.chkConnect, "OnClick", EventArgs.Empty)
              End Sub)
         WaitFor(Function() frmGDS.btnCapture.Enabled And frmGDS.chkConnect.Enabled, 60)
         Post(Sub() frmGDS.btnCapture.PerformClick())

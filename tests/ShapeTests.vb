@@ -11,8 +11,8 @@ Public Class ShapeTests
                  If Setup IsNot Nothing Then Setup()
                  dlgWaveformSetting.btnOK.PerformClick()
              End Sub)
-        WaitFor(Function() Closed(dlgWaveformSetting) Or Application.OpenForms.Cast(Of Form).Any(Function(f) f.GetType.Name = "MessageBoxForm"))
-        If Run(Function() Not Closed(dlgWaveformSetting)) Then Throw New Exception(Reply(DialogResult.OK))
+        Dim Message = Settle(Function() dlgWaveformSetting)
+        If Message IsNot Nothing Then Throw New Exception(Message)
         Return Run(Function() ActiveForm1.Pts.Take(ActiveForm1.EndPosition + 1).ToArray())
     End Function
 

@@ -90,6 +90,21 @@ Public Module Ui
         Return Text
     End Function
 
+    ''' <summary>
+    ''' Waits until Dialog has closed or a message box is open; answers that box with OK and
+    ''' returns its text, or Nothing when none opened.
+    ''' </summary>
+    Public Function Settle(ByVal Dialog As Func(Of Form)) As String
+        WaitFor(Function() Closed(Dialog()) Or Application.OpenForms.Cast(Of Form).Any(Function(f) f.GetType.Name = "MessageBoxForm"))
+        If Run(Function() Closed(Dialog())) Then Return Nothing
+        Return Reply(DialogResult.OK)
+    End Function
+
+    ''' <summary>Calls Control's protected method Name on Target with Argument, as the window system does.</summary>
+    Public Sub Raise(ByVal Target As Control, ByVal Name As String, ByVal Argument As Object)
+        GetType(Control).GetMethod(Name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Target, {Argument})
+    End Sub
+
     ''' <summary>Types FileName into the open or save dialog that is open and confirms it.</summary>
     Public Sub ChooseFile(ByVal FileName As String)
         Dim D = Dialog("DialogForm")
@@ -133,7 +148,7 @@ Public Module Ui
                 Field.Focus()
                 CType(Field, TextBox).SelectAll()
                 For Each Key In Keys
-                    GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Field, {Message.Create(Field.Handle, &H102, New IntPtr(AscW(Key)), IntPtr.Zero)})
+                    Raise(Field, "WndProc", Message.Create(Field.Handle, &H102, New IntPtr(AscW(Key)), IntPtr.Zero))
                 Next
             End Sub)
     End Sub
@@ -142,14 +157,11 @@ Public Module Ui
     Public Sub Drag(ByVal W As Form1, ByVal X1 As Double, ByVal Y1 As Double, ByVal X2 As Double, ByVal Y2 As Double)
         Run(Sub()
                 Dim Canvas = W.MP
-                Dim Raise = Sub(Name As String, X As Double, Y As Double)
-                                GetType(Control).GetMethod(Name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(W,
-                                    {New MouseEventArgs(MouseButtons.Left, 1, Canvas.CXtoPix(X), Canvas.CYtoPix(Y), 0)})
-                            End Sub
-                Raise("OnMouseDown", X1, Y1)
-                Raise("OnMouseMove", (X1 + X2) / 2, (Y1 + Y2) / 2)
-                Raise("OnMouseMove", X2, Y2)
-                Raise("OnMouseUp", X2, Y2)
+                Dim Mouse = Sub(Name As String, X As Double, Y As Double) Raise(W, Name, New MouseEventArgs(MouseButtons.Left, 1, Canvas.CXtoPix(X), Canvas.CYtoPix(Y), 0))
+                Mouse("OnMouseDown", X1, Y1)
+                Mouse("OnMouseMove", (X1 + X2) / 2, (Y1 + Y2) / 2)
+                Mouse("OnMouseMove", X2, Y2)
+                Mouse("OnMouseUp", X2, Y2)
             End Sub)
     End Sub
 
