@@ -24,7 +24,7 @@ Public Class AFGCOM
     End Structure
     <System.Runtime.InteropServices.DllImport("winmm.dll", SetLastError:=True, CharSet:=System.Runtime.InteropServices.CharSet.Ansi, _
     ExactSpelling:=True, EntryPoint:="timeGetTime")> _
-Public Shared Function timeGetTime() As Long
+Public Shared Function timeGetTime() As UInteger
     End Function
     <System.Runtime.InteropServices.DllImport("Kernel32", SetLastError:=True, CharSet:=System.Runtime.InteropServices.CharSet.Ansi, _
 ExactSpelling:=True, EntryPoint:="QueryPerformanceCounter")> _

@@ -26,7 +26,7 @@ Public Class AFGGPIB
     Private WriteCompleted As Boolean = False
     Private asyncHandle As IAsyncResult
 
-    Public Declare Function timeGetTime Lib "winmm.dll" () As Long
+    Public Declare Function timeGetTime Lib "winmm.dll" () As UInteger
     Public Declare Function QueryPerformanceCounter Lib "Kernel32" (ByRef X As Long) As Short
     Public Declare Function QueryPerformanceFrequency Lib "Kernel32" (ByRef X As Long) As Short
     Const DefaultSuffix As String = vbCrLf
@@ -103,6 +103,7 @@ Public Class AFGGPIB
                 Else
                     If bnisOpen Then
                         mbSession.Dispose()
+                        bnisOpen = False
                     End If
                     Throw ex
                 End If
@@ -118,6 +119,7 @@ Public Class AFGGPIB
         Else
             If bnisOpen Then
                 mbSession.Dispose()
+                bnisOpen = False
             End If
             Return False
         End If
@@ -160,6 +162,7 @@ Public Class AFGGPIB
                 Else
                     If bnisOpen Then
                         mbSession.Dispose()
+                        bnisOpen = False
                     End If
 
                     Throw ex
@@ -177,6 +180,7 @@ Public Class AFGGPIB
                 SendCMD("system:local", DefaultSuffix)
                 Delay(100)
                 mbSession.Dispose()
+                bnisOpen = False
             End If
 
         Catch ex As System.Exception
@@ -250,8 +254,8 @@ Public Class AFGGPIB
                 WriteCompleted = False
                 asyncHandle = mbSession.BeginWrite(CommandString, New AsyncCallback(AddressOf OnWriteComplete), Nothing)
 
-                ' Returns only after OnWriteComplete sets WriteCompleted. Messages are pumped so
-                ' the form stays responsive.
+                ' Returns only after OnWriteComplete sets WriteCompleted, also when the write
+                ' failed. Messages are pumped so the form stays responsive.
                 Do While WriteCompleted = False
                     Application.DoEvents()
                 Loop
@@ -275,6 +279,8 @@ Public Class AFGGPIB
             stringData = CInt(result.AsyncState).ToString()
             WriteCompleted = True
         Catch ex As System.Exception
+            ' A failed or terminated write also ends the wait in SendCMD_Bin_Asynchronous.
+            WriteCompleted = True
             MessageBox.Show(ex.Message)
         End Try
     End Sub

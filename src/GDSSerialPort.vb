@@ -11,7 +11,7 @@ Public Class GDSSerialPort
     Private TimeScale As Double
     Private VOffset As Double
     Private inBytes As Integer
-    Declare Function timeGetTime Lib "winmm.dll" () As Long
+    Declare Function timeGetTime Lib "winmm.dll" () As UInteger
 
 
     Declare Function QueryPerformanceCounter Lib "Kernel32" (ByRef X As Long) As Short
@@ -186,6 +186,7 @@ Public Class GDSSerialPort
             If SerialPort1.IsOpen Then
                 SerialPort1.Close()
             End If
+            IConnected = False
         Catch ex As Exception
             Throw ex
         End Try
@@ -525,6 +526,8 @@ Public Class GDSSerialPort
         Temp2 = New Byte(3) {}
         Length = 0
         tmp = ""
+        ' Nothing of an earlier capture is parsed again.
+        RdByte = New Byte() {}
         Try
             'Refresh read buffer
             Select Case ProductSeries
@@ -565,9 +568,9 @@ Public Class GDSSerialPort
 
                     ReDim ClearBuffer(inBytes - 1)
                     SerialPort1.Read(ClearBuffer, 0, inBytes)
-                    ' k is 0 only on the first chunk; the loops below leave it above 0, so the
-                    ' header is parsed once and must arrive whole in that first chunk.
-                    If k = 0 Then
+                    ' i is 0 only on the first chunk, so the header is parsed once and must arrive
+                    ' whole in that first chunk.
+                    If i = 0 Then
                         xx = Val(Chr(ClearBuffer(1)))
                         ' The reply starts with "#", one digit xx, then xx length digits; Length
                         ' counts eight non-sample bytes, the first four holding the sample rate,
@@ -597,7 +600,8 @@ Public Class GDSSerialPort
                     SelfCauseTimeOut = True
                 End If
                 k += 1
-            Loop Until (inBytes = 0 Or SelfCauseTimeOut = True)
+                ' Polling goes on until the reply has begun and then stops coming.
+            Loop Until ((inBytes = 0 And i > 0) Or SelfCauseTimeOut = True)
 
             'Least point count = 1<---Get only least 1st point for Error values
             If TPointCount < 1 Then TPointCount = 1
@@ -631,11 +635,12 @@ Public Class GDSSerialPort
 
         Catch ex As Exception
             ' Errors whose message contains this text are dropped silently; all others go to a
-            ' message box. ReadWave never rethrows, so WaveData and SampleRate keep whatever they
-            ' held when the failure occurred.
+            ' message box. ReadWave never rethrows; WaveData is cleared, so the caller sees that no
+            ' capture was read.
             If InStr(ex.Message, "作業逾時", vbTextCompare) = 0 Then
                 MessageBox.Show(ex.Message)
             End If
+            WaveData = Nothing
 
 
         End Try
@@ -678,6 +683,6 @@ Public Class GDSSerialPort
 
     End Sub
     Private Sub GDSSerialPort_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
-
+        If SerialPort1 IsNot Nothing Then SerialPort1.Dispose()
     End Sub
 End Class

@@ -46,7 +46,7 @@ Module Module2
     Public DisplaySamplingRate As Double
 
     ' For high-resolution timer on windows...
-    Declare Function timeGetTime Lib "winmm.dll" () As Long
+    Declare Function timeGetTime Lib "winmm.dll" () As UInteger
 
     'Delay
     '--------------

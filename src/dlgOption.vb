@@ -38,6 +38,8 @@ Public Class dlgOption
          Me.Close()
          Me.OK_Button.Enabled = True
       Catch ex As Exception
+         ' A port or address that cannot be used is reported, and the dialog stays open.
+         MsgBox(ex.Message)
          Me.OK_Button.Enabled = True
       End Try
    End Sub
@@ -74,7 +76,8 @@ Public Class dlgOption
          AFGCOMPortName = cboComPort.Text
       End If
 
-      cboGPIBDescript.SelectedIndex = 0
+      ' The first address only when the saved one is not in the list.
+      If cboGPIBDescript.SelectedIndex = -1 Then cboGPIBDescript.SelectedIndex = 0
    End Sub
 
    Private Sub dlgOption_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load

@@ -52,7 +52,7 @@ Public Class dlgSetDUTSampleRate
 
             count = 0
             ' Up to three attempts; a thrown exception counts as a failed attempt like a False
-            ' return. After three failures AFGIsConnected stays False and no error is shown.
+            ' return. After three failures AFGIsConnected stays False and the error is shown.
             Do Until (AFGIsConnected Or count >= 3)
                 Try
                     If AFG.connect() Then
@@ -66,6 +66,7 @@ Public Class dlgSetDUTSampleRate
                     count = count + 1
                 End Try
             Loop
+            If Not AFGIsConnected Then MsgBox("Connected Error!")
 
         Catch ex As Exception
             MsgBox(ex.ToString)
@@ -174,6 +175,8 @@ Public Class dlgSetDUTSampleRate
 
 
     Private Sub cboUnit_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboFreqUnit.SelectedIndexChanged
+        ' The limit of the new unit applies to the number already there.
+        nupdnSamplerate_ValueChanged(sender, e)
     End Sub
 
     ''' <summary>

@@ -48,7 +48,9 @@ Public Class frmGDS
         DrawGridWave(GDSCanvas, e.Graphics, picWave.ClientSize.Width, picWave.ClientSize.Height, EditLeft, EditTop, EditWidth, EditHeight, GDSWave, Me.BackColor, 20)
         ' Outlines the middle half of the horizontal range, from 25% to 75% of EditWidth, at full
         ' height.
-        e.Graphics.DrawRectangle(New Pen(Color.Blue, sWidth), GDSCanvas.CXtoPix(EditWidth * 0.25), GDSCanvas.CYtoPix(EditTop), CType(GDSCanvas.CWtoPix(EditWidth) * 0.5, Integer), GDSCanvas.CHtoPix(EditHeight))
+        Using BluePen As New Pen(Color.Blue, sWidth)
+            e.Graphics.DrawRectangle(BluePen, GDSCanvas.CXtoPix(EditWidth * 0.25), GDSCanvas.CYtoPix(EditTop), CType(GDSCanvas.CWtoPix(EditWidth) * 0.5, Integer), GDSCanvas.CHtoPix(EditHeight))
+        End Using
     End Sub
 
     Private Sub frmGDS_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown

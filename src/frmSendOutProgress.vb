@@ -563,6 +563,9 @@ Public Class frmSendOutProgress
                 Catch ex As Exception
                     ConnectFail = False
                     AFG.Dispose()
+                    ' The next attempt takes a new port object, as Load makes it.
+                    AFG = New AFGCOM
+                    AFG.PortName = Module2.AFGCOMPortName
                     Delay(100)
                     i = i + 1
                 End Try
@@ -997,7 +1000,8 @@ Public Class frmSendOutProgress
             handle = CInt(result.AsyncState).ToString
             WriteCompleted = True
         Catch ex As Exception
-
+            ' An interrupted or failed write also ends the wait in SendCMD_Bin_Asynchronous.
+            WriteCompleted = True
             MessageBox.Show(ex.Message)
 
         End Try

@@ -66,6 +66,18 @@ Public Class InstrumentTests
                 Assert.True(mdiMain.RS232ToolStripMenuItem.Checked And Not mdiMain.USBToolStripMenuItem.Checked)
             End Sub)
         Assert.Equal("Connected Error!", Choose(Function() mdiMain.GPIBToolStripMenuItem, "2"))
+        ' Opened again, Options shows the saved address; an address that cannot be used is
+        ' reported and the dialog stays open.
+        Run(Sub() dlgOption.cboGPIBDescript.Text = "5")
+        Post(Sub() mdiMain.OptionsToolStripMenuItem.PerformClick())
+        WaitFor(Function() dlgOption.Visible AndAlso dlgOption.cboGPIBDescript.Text = "2")
+        Post(Sub()
+                 dlgOption.cboGPIBDescript.SelectedIndex = -1
+                 dlgOption.OK_Button.PerformClick()
+             End Sub)
+        Assert.NotEmpty(Reply(DialogResult.OK))
+        Run(Sub() dlgOption.Cancel_Button.PerformClick())
+        WaitFor(Function() Closed(dlgOption))
         Assert.Equal("", Choose(Function() mdiMain.GPIBToolStripMenuItem, "1"))
         Run(Sub() Assert.Equal(31, dlgOption.cboGPIBDescript.Items.Count))
     End Sub
@@ -73,6 +85,21 @@ Public Class InstrumentTests
     <Fact>
     Public Sub MachineSampleRateSetsTheRateOnTheInstrument()
         Dim W = StartWith("AFG3000(single)")
+        ' With no instrument at the address the dialog says so; a rate typed in KSa/s is held to
+        ' the model's maximum when the unit becomes MSa/s.
+        Choose(Function() mdiMain.GPIBToolStripMenuItem, "2")
+        Post(Sub() mdiMain.MachineSampleRateToolStripMenuItem.PerformClick())
+        Assert.Equal("Connected Error!", Reply(DialogResult.OK))
+        Run(Sub()
+                dlgSetDUTSampleRate.cboFreqUnit.Text = "KSa/s"
+                dlgSetDUTSampleRate.nupdnSamplerate.Value = 200000
+                dlgSetDUTSampleRate.cboFreqUnit.Text = "MSa/s"
+                Assert.Equal(CDec(SampRateMax), dlgSetDUTSampleRate.nupdnSamplerate.Value)
+                dlgSetDUTSampleRate.Cancel_Button.PerformClick()
+            End Sub)
+        WaitFor(Function() Closed(dlgSetDUTSampleRate))
+        ' Under Mono a dialog shown again raises no second Shown, which connects.
+        Run(Sub() dlgSetDUTSampleRate.Dispose())
         Choose(Function() mdiMain.GPIBToolStripMenuItem, "1")
         Post(Sub() mdiMain.MachineSampleRateToolStripMenuItem.PerformClick())
         Dim Connected = GetType(dlgSetDUTSampleRate).GetField("AFGIsConnected", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)

@@ -12,7 +12,7 @@ static int64_t now_ns(void)
 }
 
 /* Milliseconds in a 32-bit counter that wraps, as the Windows one does. */
-int64_t timeGetTime(void) { return (uint32_t)(now_ns() / 1000000); }
+uint32_t timeGetTime(void) { return (uint32_t)(now_ns() / 1000000); }
 
 short QueryPerformanceCounter(int64_t *x) { *x = now_ns(); return 1; }
 
