@@ -198,7 +198,7 @@ Public Class Form1
         ' Aims at about 100 x and 80 y subdivisions, with the spacing rounded to 0.1. Worked:
         ' EditWidth 1000 gives 10 and EditWidth 8 gives 0.1. Much smaller spans round the spacing
         ' to 0, so the division counts below rely on spans of at least 8, the limit ZoomSubThreat
-        ' applies.
+        ' and ZoomToSelect apply.
         If XGridlineAuto Then XSubGridlineSpacing = (CInt((Math.Abs(Me.EditWidth / 100) * 10)) / 10)
         If YGridlineAuto Then YSubGridlineSpacing = (CInt((Math.Abs(Me.EditHeight / 80) * 10)) / 10)
 
@@ -282,7 +282,7 @@ Public Class Form1
         ' last step. The axis labels come after them because they sit in these areas.
         MP.MyGraphic.FillRectangle(BorderBrush, MP.CXtoPix(EditLeft), 0, Me.ClientSize.Width, MP.CYtoPix(EditTop) - 2)
         MP.MyGraphic.FillRectangle(BorderBrush, MP.CXtoPix(EditLeft), MP.CYtoPix(EditTop - EditHeight) + 2, Me.ClientSize.Width, Me.ClientSize.Height - MP.CYtoPix(EditTop - EditHeight))
-        MP.MyGraphic.FillRectangle(BorderBrush, MP.CXtoPix(EditLeft + EditWidth) + 2, MP.CYtoPix(EditTop), Me.ClientSize.Width - MP.CXtoPix(EditWidth + EditLeft), MP.CWtoPix(EditHeight))
+        MP.MyGraphic.FillRectangle(BorderBrush, MP.CXtoPix(EditLeft + EditWidth) + 2, MP.CYtoPix(EditTop), Me.ClientSize.Width - MP.CXtoPix(EditWidth + EditLeft), MP.CHtoPix(EditHeight))
 
         ''Draw Insert Position Marker    
         If InsertPosition <= UBound(Pts) Then
@@ -342,6 +342,7 @@ Public Class Form1
         Else
             MP.MyGraphic.DrawString(StrTmp, TextFont, Brushes.Black, MP.Width - TextSize.Width, MP.CYtoPix(EditTop - EditHeight) + 2)
         End If
+        LinePen.Dispose() : TextFont.Dispose() : OrgBrush.Dispose() : BorderBrush.Dispose()
 
     End Sub
 
@@ -380,6 +381,7 @@ Public Class Form1
 
         ' g is refreshed on every redraw. MouseMove uses it to draw rubber bands straight onto the
         ' form without touching the buffer.
+        If g IsNot Nothing Then g.Dispose()
         g = Me.CreateGraphics()
         g.DrawImage(MP.Mybmp, 0, 0)
 
@@ -496,6 +498,7 @@ Public Class Form1
 
             DestGraphic.DrawImage(MP.Mybmp, 0, 0)
             DestGraphic.DrawImage(Bmp2, SelStartPix_X, MP.CYtoPix(EditTop))
+            Graph1.Dispose() : Graph2.Dispose() : Bmp1.Dispose() : Bmp2.Dispose()
         End If
     End Sub
 
@@ -890,6 +893,9 @@ Public Class Form1
             If EditTop > DefaultVpp Then EditTop = DefaultVpp
             If EditTop - EditHeight < -DefaultVpp Then EditHeight = EditTop + DefaultVpp
             If EditTop - EditHeight > DefaultVpp Then EditHeight = EditTop - DefaultVpp
+            ' The grid needs spans of at least 8, as ZoomSubThreat keeps them.
+            If EditWidth < 8 Then EditWidth = 8
+            If EditHeight < 8 Then EditHeight = 8
 
             SaveToUndo()
             RedrawForm(False)
@@ -1238,7 +1244,7 @@ Public Class Form1
             UndoItems = UndoItems - 1
             ' When the slot before the one just restored is the slot written last, the older
             ' records have been overwritten by the ring, so undo stops here.
-            If ((UndoRecordIndex - 1) Mod AcceptUndoTimes) = LastSaveIndex Then
+            If ((UndoRecordIndex - 1 + AcceptUndoTimes) Mod AcceptUndoTimes) = LastSaveIndex Then
                 UndoItems = 0
             End If
 
@@ -1321,8 +1327,8 @@ Public Class Form1
         Next
         ' Maps the middle of the range to 0 and stretches the range to ±DefaultVpp. Worked: min
         ' -100 and max 300 give YMean 100 and YRatio 2 * DefaultVpp / 400, so 300 becomes
-        ' DefaultVpp and -100 becomes -DefaultVpp.
-        YRatio = (DefaultVpp * 2) / (MaxV - MinV)
+        ' DefaultVpp and -100 becomes -DefaultVpp. A flat wave has no range and becomes 0.
+        If MaxV > MinV Then YRatio = (DefaultVpp * 2) / (MaxV - MinV)
         YMean = (MaxV + MinV) / 2
         For i = 0 To UBound(Pts)
             Pts(i) = (Pts(i) - YMean) * YRatio
@@ -1434,7 +1440,7 @@ Public Class Form1
         ' Recentres an axis only when the target lies outside the view, then clamps the view to
         ' the valid range.
         If EditLeft > X Then EditLeft = X - EditWidth / 2
-        If EditLeft + Me.Width < X Then EditLeft = X - EditWidth / 2
+        If EditLeft + EditWidth < X Then EditLeft = X - EditWidth / 2
         If EditTop < Y Then EditTop = Y + EditHeight / 2
         If EditTop - EditHeight > Y Then EditTop = Y + EditHeight / 2
         If EditLeft < 0 Then EditLeft = 0

@@ -225,16 +225,17 @@ Module Module1
             BlendImages(destImage, 0, 0, destImage.Width, destImage.Height, srcImage, 0, 0, BlendOp)
         End Sub
 
+        ' Without a source image, the destination is blended with itself.
         Public Sub BlendImages(ByVal destImage As Image, ByVal BlendOp As BlendOperation)
-            BlendImages(destImage, 0, 0, destImage.Width, destImage.Height, Nothing, 0, 0, BlendOp)
+            BlendImages(destImage, 0, 0, destImage.Width, destImage.Height, destImage, 0, 0, BlendOp)
         End Sub
 
         Public Sub BlendImages(ByVal destImage As Image, ByVal destX As Integer, ByVal destY As Integer, ByVal BlendOp As BlendOperation)
-            BlendImages(destImage, destX, destY, destImage.Width - destX, destImage.Height - destY, Nothing, 0, 0, BlendOp)
+            BlendImages(destImage, destX, destY, destImage.Width - destX, destImage.Height - destY, destImage, 0, 0, BlendOp)
         End Sub
 
         Public Sub BlendImages(ByVal destImage As Image, ByVal destX As Integer, ByVal destY As Integer, ByVal destWidth As Integer, ByVal destHeight As Integer, ByVal BlendOp As BlendOperation)
-            BlendImages(destImage, destX, destY, destWidth, destHeight, Nothing, 0, 0, BlendOp)
+            BlendImages(destImage, destX, destY, destWidth, destHeight, destImage, 0, 0, BlendOp)
         End Sub
 
 
@@ -298,8 +299,8 @@ Module Module1
             'Init array locations and the lock them
             Dim p1(nheight1) As Byte
             Dim p2(nHeight) As Byte
-            Marshal.Copy(nScan02, p2, 0, nHeight)
-            Marshal.Copy(nScan0, p1, 0, nheight1)
+            Marshal.Copy(nScan02, p2, 0, nHeight + 1)
+            Marshal.Copy(nScan0, p1, 0, nheight1 + 1)
 
             'Loop through each line and run function on it
             For y = 0 To mHeight
@@ -311,7 +312,7 @@ Module Module1
                 Next x
             Next y
             'Copy results back to memory and unlock array and bitmaps
-            Marshal.Copy(p1, 0, nScan0, nheight1)
+            Marshal.Copy(p1, 0, nScan0, nheight1 + 1)
             ' The destination is unlocked only after the buffer has been copied back, so the
             ' blended bytes are in place when the lock releases them.
             srcBMP.UnlockBits(myBitmapData2)
@@ -365,9 +366,9 @@ Module Module1
             Dim p1(nheight1) As Byte
             Dim p2(nHeight) As Byte
             Try
-                Marshal.Copy(nScan0, p1, 0, nheight1)
+                Marshal.Copy(nScan0, p1, 0, nheight1 + 1)
 
-                Marshal.Copy(nScan02, p2, 0, nHeight)
+                Marshal.Copy(nScan02, p2, 0, nHeight + 1)
 
                 ' Loops over pixels rather than bytes, because each call needs one whole pixel.
                 For y = 0 To destHeight - 1
@@ -383,12 +384,16 @@ Module Module1
                                            p1(x * 3 + y * nLFS))
                     Next x
                 Next y
-                Marshal.Copy(p1, 0, nScan0, nheight1)
+                Marshal.Copy(p1, 0, nScan0, nheight1 + 1)
                 myBM2.UnlockBits(myBitmapData2)
                 myBM1.UnlockBits(myBitmapData1)
                 myBM2.Dispose()
             Catch ex As Exception
                 MsgBox(ex)
+                ' Nothing is returned, so BlendImages leaves the destination as it was.
+                myBM2.Dispose()
+                myBM1.Dispose()
+                myBM1 = Nothing
             End Try
             Return myBM1
         End Function

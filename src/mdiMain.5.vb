@@ -60,7 +60,7 @@ Partial Public Class mdiMain
     ''' </summary>
     Private Sub WriteToArbFile(ByVal FileName As String, ByVal PointArray() As Double, ByVal WaveStartPoint As Long, ByVal WaveStopPoint As Long, Optional ByVal FileStartValue As Long = 0)
         Try
-            Dim FileWriter As New IO.StreamWriter(FileName, False)
+            Dim FileWriter As IO.StreamWriter = If(Trim(FileName) <> "", New IO.StreamWriter(FileName, False), Nothing)
             Dim WF As Integer, WFLength As Long
             ' The count is inclusive, e.g. points 0 to 99 give a length of 100.
             WFLength = WaveStopPoint - WaveStartPoint + 1
@@ -319,12 +319,11 @@ Partial Public Class mdiMain
         If ActiveMdiChild Is Nothing Then
             Exit Sub
         Else
-            SXInt = Long.Parse(SelectedXToolStripTextBox.Text, inStyle)
-            LenInt = Long.Parse(SelectedXLengthToolStripTextBox.Text, inStyle)
-            SVpp = Long.Parse(SelectedYToolStripTextBox.Text, inStyle)
-            Dvpp = Long.Parse(SelectedYStopToolStripTextBox.Text, inStyle)
+            ' Whole numbers only; anything else in a box leaves the selection as it was.
+            If Not (Long.TryParse(SelectedXToolStripTextBox.Text, inStyle, Nothing, SXInt) And Long.TryParse(SelectedXLengthToolStripTextBox.Text, inStyle, Nothing, LenInt) And
+                    Long.TryParse(SelectedYToolStripTextBox.Text, inStyle, Nothing, SVpp) And Long.TryParse(SelectedYStopToolStripTextBox.Text, inStyle, Nothing, Dvpp)) Then Exit Sub
 
-            SXInt = Long.Parse(SelectedXToolStripTextBox.Text, NumberStyles.AllowThousands)
+            SXInt = Long.Parse(SelectedXToolStripTextBox.Text, inStyle)
 
             ' A negative length selects backwards from the entered start, e.g. start 100 and
             ' length -30 becomes start 70, length 30.
@@ -379,16 +378,16 @@ Partial Public Class mdiMain
         If ActiveMdiChild Is Nothing Then
             Exit Sub
         Else
-            If Not IsNumeric(SelectedXToolStripTextBox.Text) Then
+            If Not Double.TryParse(SelectedXToolStripTextBox.Text, inStyle, Nothing, 0) Then
                 Exit Sub
             End If
-            If Not IsNumeric(SelectedXLengthToolStripTextBox.Text) Then
+            If Not Double.TryParse(SelectedXLengthToolStripTextBox.Text, inStyle, Nothing, 0) Then
                 Exit Sub
             End If
-            If Not IsNumeric(SelectedYToolStripTextBox.Text) Then
+            If Not Double.TryParse(SelectedYToolStripTextBox.Text, inStyle, Nothing, 0) Then
                 Exit Sub
             End If
-            If Not IsNumeric(SelectedYStopToolStripTextBox.Text) Then
+            If Not Double.TryParse(SelectedYStopToolStripTextBox.Text, inStyle, Nothing, 0) Then
                 Exit Sub
             End If
 
@@ -461,6 +460,8 @@ Partial Public Class mdiMain
             If Dvpp > DefaultVpp Then
                 Dvpp = DefaultVpp
             End If
+            If SVpp > DefaultVpp Then SVpp = DefaultVpp
+            If Dvpp < -DefaultVpp Then Dvpp = -DefaultVpp
 
             ' After clamping, both ends may sit on the same top or bottom limit. These two lines
             ' restore the 8 unit span there, e.g. both at DefaultVpp gives a start of DefaultVpp -
@@ -553,12 +554,12 @@ Partial Public Class mdiMain
     End Sub
 
     Private Sub GoToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GoToolStripButton.Click
-        Dim curlocPoint As Long
+        Dim curlocPoint As Double
         Dim curlocVValue As Long
         If ActiveMdiChild Is Nothing Then
             Exit Sub
         Else
-            If Not IsNumeric(GotoCursorToolStripTextBox.Text) Then
+            If Not Double.TryParse(GotoCursorToolStripTextBox.Text, NumberStyles.Any, Nothing, 0) Then
                 Exit Sub
             End If
 
@@ -568,7 +569,7 @@ Partial Public Class mdiMain
                 GotoCursorToolStripTextBox.Text = DefaultPoints
             End If
 
-            curlocPoint = CInt(Double.Parse(GotoCursorToolStripTextBox.Text, NumberStyles.Any))
+            curlocPoint = Math.Round(Double.Parse(GotoCursorToolStripTextBox.Text, NumberStyles.Any))
 
             If curlocPoint > DefaultPoints Then curlocPoint = CType(DefaultPoints, Long)
             If curlocPoint < 0 Then curlocPoint = 0

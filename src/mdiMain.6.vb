@@ -23,11 +23,11 @@ Partial Public Class mdiMain
     ''' user types.
     ''' </summary>
     Private Sub GotoCursorToolStripTextBox_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles GotoCursorToolStripTextBox.TextChanged
-        Dim nPos As Long
+        Dim nPos As Double
 
         ' Without an active child there is no Pts array to index, so typing only edits the box.
         If (ActiveMdiChild Is Nothing) Then Exit Sub
-        If IsNumeric(GotoCursorToolStripTextBox.Text) Then
+        If Double.TryParse(GotoCursorToolStripTextBox.Text, NumberStyles.Any, Nothing, 0) Then
 
             ' Str puts a leading space before a non-negative value, so the limit is one character
             ' more than the digits of DefaultPoints. For example, Str(4096) is " 4096", so up to 5
@@ -37,9 +37,9 @@ Partial Public Class mdiMain
                 GotoCursorToolStripTextBox.Text = CStr(DefaultPoints)
             End If
 
-            ' CInt rounds halves to even, so "2.5" selects point 2 and "3.5" selects point 4.
+            ' Math.Round rounds halves to even, so "2.5" selects point 2 and "3.5" selects point 4.
             ' Parsing follows the current culture.
-            nPos = CInt(Double.Parse(GotoCursorToolStripTextBox.Text, NumberStyles.Any))
+            nPos = Math.Round(Double.Parse(GotoCursorToolStripTextBox.Text, NumberStyles.Any))
             ' An index outside the array leaves the previous value on the label rather than
             ' clearing it.
             If ((nPos >= 0) And (nPos <= UBound(ActiveForm1.Pts))) Then

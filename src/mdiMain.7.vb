@@ -67,7 +67,7 @@ Partial Public Class mdiMain
         MachineSampleRateToolStripMenuItem.Text = "Machine Sample Rate"
         ApplicatiToolStripMenuItem.Text = "Applications(&A)"
         ResponseWithGDSToolStripMenuItem.Text = "Response (With GDS)"
-        OptionsToolStripMenuItem.Text = "ptions ..."
+        OptionsToolStripMenuItem.Text = "Options...(&O)"
         SelectAFGToolStripMenuItem.Text = "Select AFG"
         LangrageToolStripMenuItem.Text = "Language"
         EnglishToolStripMenuItem.Text = "English"

@@ -65,6 +65,11 @@ Public Class MathTests
                 Assert.Equal({-50.0, -100}, W.Pts.Skip(7).Take(2).ToArray())
                 mdiMain.ExpandToFitToolStripMenuItem.PerformClick()
                 Assert.Equal(511, W.Pts.Max())
+                ' A flat wave has no range to expand and stays at 0.
+                W.ClearWave()
+                W.PasteWave({0.0, 0, 0}, True)
+                mdiMain.ExpandToFitToolStripMenuItem.PerformClick()
+                Assert.All(W.Pts, Sub(v) Assert.Equal(0, v))
             End Sub)
     End Sub
 
