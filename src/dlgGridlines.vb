@@ -232,6 +232,7 @@ Public Class dlgGridlines
         Dim gf As Graphics = picPreview.CreateGraphics
         'Copy just backup buffer to the viewer
         gf.DrawImage(ActiveForm1.MP.Mybmp, 0, 0, picPreview.Width, picPreview.Height)
+        gf.Dispose()
 
         RestoreGridline()
 

@@ -196,7 +196,8 @@ Public Class dlgMath
                         tmp2 = OperResult(i)
                     End If
                 Next
-                Zoom = (DefaultVpp * 2) / (tmp - tmp2)
+                ' A flat result has no range to fit and becomes 0.
+                If tmp > tmp2 Then Zoom = (DefaultVpp * 2) / (tmp - tmp2)
                 Offset = (tmp + tmp2) / 2
 
                 For i = 0 To UBound(OperResult, 1)
@@ -221,6 +222,7 @@ Public Class dlgMath
         DrawGridWave(Oper1Canvas, Oper1Graphic, picOper1.Width, picOper1.Height, EditLeft, EditTop, EditWidth, EditHeight, Oper1, picOper1.BackColor, 10)
         DrawGridWave(Oper2Canvas, Oper2Graphic, picOper2.Width, picOper2.Height, EditLeft, EditTop, EditWidth, EditHeight, Oper2, picOper2.BackColor, 10)
         DrawGridWave(ResultCanvas, ResultGraphic, picOperResult.Width, picOperResult.Height, EditLeft, EditTop, EditWidth, EditHeight, OperResult, picOperResult.BackColor, 10)
+        Oper1Graphic.Dispose() : Oper2Graphic.Dispose() : ResultGraphic.Dispose()
     End Sub
 
     Private Sub picOper2_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles picOper2.Paint
@@ -374,6 +376,8 @@ Public Class dlgMath
 
                 'START CALC---------------------------------------------------------
                 If EndPosition < StartPosition Then
+                    ' A single point holds its value to the last slot.
+                    If EndPosition = 0 Then Oper2(StartPosition) = Oper2Temp(0)
                     'get point rate
                     PtsRate = (StartPosition + 1) / (EndPosition + 1)
 

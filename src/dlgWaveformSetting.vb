@@ -45,6 +45,7 @@ Public Class dlgWaveformSetting
     ''' This is a Single because a frame can end in 1.5 stop bits.
     ''' </summary>
     Dim TotalDataBits As Single = 0                   ' 總數據位
+    Dim AMILast1Level As Double                       ' Bipolar-AMI: last mark of the latest draw
     ' ===================================================
     ' 分佈圖機關
     Dim dg As Graphics
@@ -182,18 +183,21 @@ Public Class dlgWaveformSetting
     Private Sub OK_Button_Click(ByVal sender As Object, ByVal e As System.EventArgs) _
             Handles btnOK.Click
 
-        DrawGraphic()
         Select Case LCase(Me.Owner.Name)
             Case LCase("Form1"), LCase("MDIMain")
-                ' With no active editor, one is opened before the points are filled in.
+                ' With no active editor, one is opened before the points are made, since some
+                ' codes start from its level.
                 If ActiveForm1 Is Nothing Then
                     mdiMain.ShowNewActiveForm(False)
                 End If
+                DrawGraphic()
                 ActiveForm1.FillPointToWaveArray(Pts)
+                If Trim(LCase(cboWaveform.Text)) = "bipolar-ami" Then ActiveForm1.Bipolar_AMI_Last1Level = AMILast1Level
                 ActiveForm1.SaveToUndo()
                 ActiveForm1.RedrawForm(True)
             Case LCase("dlgMath")
                 ' For the math dialog, the array itself becomes the second operand.
+                DrawGraphic()
                 dlgMath.Oper2 = Pts
         End Select
         Me.DialogResult = Windows.Forms.DialogResult.OK
@@ -363,6 +367,7 @@ Public Class dlgWaveformSetting
                 MP.MyGraphic.DrawCurve(Pens.BlueViolet, p)
             End If
             g.DrawImage(MP.Mybmp, 0, 0)
+            pn.Dispose() : sfont.Dispose() : gb.Dispose()
         Catch ex As Exception
             MsgBox(ex.ToString)
         Finally
@@ -384,6 +389,7 @@ Public Class dlgWaveformSetting
             PointCount = nupdnPoint.Value
         End If
         DrawPreviewGraphic(g)
+        g.Dispose()
     End Sub
 
     Private Sub FunctionGen()
@@ -611,8 +617,9 @@ Public Class dlgWaveformSetting
                         Next vi
                     Next ri
                 Case "bipolar-ami"               ' 雙極 AMI
-                    ' The polarity of the last mark is kept on ActiveForm1 and written back after
-                    ' the loop, so the alternation carries on across separate insertions.
+                    ' The polarity of the last mark is kept on ActiveForm1; OK writes this draw's
+                    ' last mark back, so the alternation carries on across separate insertions
+                    ' however often the preview is drawn.
                     v1 = ActiveForm1.Bipolar_AMI_Last1Level
                     If (DataBits - 1) * nupdnBitPoint.Value + (nupdnBitPoint.Value - 1) > UBound(Pts) Then Debug.Print("陣列範圍不足") : Exit Sub
                     ctext = StrReverse(txtBinaryData.Text)
@@ -636,7 +643,7 @@ Public Class dlgWaveformSetting
                             Pts(ri * nupdnBitPoint.Value + vi) = a
                         Next vi
                     Next ri
-                    ActiveForm1.Bipolar_AMI_Last1Level = v1
+                    AMILast1Level = v1
                 Case "pseudoternary"            ' 雙極 Pseudoternary
                     ' This starts from the level kept on ActiveForm1. Here the 1 bits sit at
                     ' ZeroLevel and the 0 bits alternate.
@@ -814,7 +821,7 @@ Public Class dlgWaveformSetting
     End Sub
 
     ''' <summary>
-    ''' Needs ActiveForm1, whose sample rate is shown in the title with three decimals.
+    ''' Shows ActiveForm1's sample rate in the title with three decimals, once there is an editor.
     ''' </summary>
     Private Sub dlgWaveformSetting_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
         If mdiMain.languageOK Then
@@ -822,7 +829,7 @@ Public Class dlgWaveformSetting
         Else
             chinese1 = "波形设置(采样率："
         End If
-        Me.Text = chinese1 + FormatNumber(ActiveForm1.SampleRate, 3, , , TriState.True) + "Hz)"
+        If Not (ActiveForm1 Is Nothing) Then Me.Text = chinese1 + FormatNumber(ActiveForm1.SampleRate, 3, , , TriState.True) + "Hz)"
     End Sub
 
     Private Sub picPreviewWave_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles picPreviewWave.Paint
@@ -879,6 +886,8 @@ Public Class dlgWaveformSetting
                 lblLevel.Visible = True
                 nupdnLevelHi.Visible = True
                 chkDistribution.Visible = False
+                lblPhase.Visible = True
+                nupdnPhase.Visible = True
                 lblCycle.Visible = True
                 nupdnCycle.Visible = True
             Case "sinc"
@@ -1014,8 +1023,8 @@ Public Class dlgWaveformSetting
                     ParityBit = 0
                 End If
                 StopBit = Val(cboStopBit.Text)
-                If CDbl(nupdnBitPoint.Value) * (Val(cboBits.Text) + StopBit + ParityBit) > DefaultPoints Then
-                    nupdnBitPoint.Value = DefaultPoints / (Val(cboBits.Text) + StopBit + ParityBit)
+                If CDbl(nupdnBitPoint.Value) * (Val(cboBits.Text) + StopBit + ParityBit + 1) > DefaultPoints Then
+                    nupdnBitPoint.Value = DefaultPoints / (Val(cboBits.Text) + StopBit + ParityBit + 1)
                 End If
                 TotalDataBits = (StartBit + DataBits + ParityBit) + StopBit
                 PointCount = TotalDataBits * CSng(nupdnBitPoint.Value)
@@ -1032,6 +1041,11 @@ Public Class dlgWaveformSetting
                 lblLevel.Visible = True
                 nupdnLevelHi.Visible = True
                 chkDistribution.Visible = False
+                nupdnDampFact.Visible = False
+                lblPhase.Visible = True
+                nupdnPhase.Visible = True
+                lblCycle.Visible = True
+                nupdnCycle.Visible = True
             Case Else
                 grpDigitalSignal.Visible = False
                 GroupBox1.Visible = True

@@ -70,7 +70,25 @@ Public Class MathTests
                 W.PasteWave({0.0, 0, 0}, True)
                 mdiMain.ExpandToFitToolStripMenuItem.PerformClick()
                 Assert.All(W.Pts, Sub(v) Assert.Equal(0, v))
+                ' A cut that starts at the last point takes that one point.
+                W.PasteWave({10.0, 10, 30, 40}, True)
+                SelectRange(W.EndPosition, W.EndPosition + 5)
+                W.CutWave()
+                Assert.Single(CopyPts)
+                SelectRange(0, 1)
             End Sub)
+        ' Resized by Math Size, the one point is added to every sample; Fit Amp turns a flat
+        ' result into 0.
+        Operate(mdiMain.AddToolStripMenuItem, Sub()
+                                                  dlgMath.chkMathSize.Checked = True
+                                                  dlgMath.btnFormMem.PerformClick()
+                                              End Sub)
+        Run(Sub()
+                Assert.Equal({10 + CopyPts(0), 10 + CopyPts(0)}, W.Pts.Take(2))
+                SelectRange(0, 1)
+            End Sub)
+        Operate(mdiMain.AbsoluteToolStripMenuItem, Sub() dlgMath.chkFitAmp.Checked = True)
+        Run(Sub() Assert.Equal({0.0, 0}, W.Pts.Take(2)))
     End Sub
 
     <Fact>

@@ -71,6 +71,18 @@ Public Class ShapeTests
             ' Two marks of AMI (two zeros of Pseudoternary) alternate between the high and low levels.
             Assert.Equal({-511.0, 511}, P.Where(Function(v) v <> 0).Distinct().OrderBy(Function(v) v))
         Next
+        ' Bipolar-AMI marks alternate from one insertion to the next, however often the preview
+        ' is drawn before OK.
+        Dim Marks As New List(Of Double)
+        For Each Redraws In {0, 0, 1}
+            Run(Sub() ActiveForm1.ClearWave())
+            P = Generate(Function() mdiMain.BipolarAMIToolStripMenuItem, Sub()
+                                                                              dlgWaveformSetting.txtBinaryData.Text = "1000"
+                                                                              If Redraws > 0 Then dlgWaveformSetting.picPreviewWave.Refresh()
+                                                                          End Sub)
+            Marks.Add(P(30))
+        Next
+        Assert.Equal({511.0, -511, 511}, Marks)
     End Sub
 
     <Fact>
