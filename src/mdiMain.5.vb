@@ -323,8 +323,6 @@ Partial Public Class mdiMain
             If Not (Long.TryParse(SelectedXToolStripTextBox.Text, inStyle, Nothing, SXInt) And Long.TryParse(SelectedXLengthToolStripTextBox.Text, inStyle, Nothing, LenInt) And
                     Long.TryParse(SelectedYToolStripTextBox.Text, inStyle, Nothing, SVpp) And Long.TryParse(SelectedYStopToolStripTextBox.Text, inStyle, Nothing, Dvpp)) Then Exit Sub
 
-            SXInt = Long.Parse(SelectedXToolStripTextBox.Text, inStyle)
-
             ' A negative length selects backwards from the entered start, e.g. start 100 and
             ' length -30 becomes start 70, length 30.
             If LenInt < 0 Then
