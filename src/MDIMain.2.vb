@@ -1,4 +1,0 @@
-Partial Public Class mdiMain
-    Inherits System.Windows.Forms.Form
-
-End Class
