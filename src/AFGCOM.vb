@@ -265,7 +265,7 @@ Public Shared Function QueryPerformanceFrequency(ByRef X As Long) As Short
     ''' </summary>
     Public Function SendQuery(ByVal Command As String, ByRef inbyte As Byte(), Optional ByVal Delay_mS As Long = 50, Optional ByVal BytesMustRecieve As Integer = 0, Optional ByVal TimeOut_S As Integer = 1) As Boolean
         Dim count As Integer = 0
-        Dim Sucess As Boolean = False
+        Dim Success As Boolean = False
         Dim StartTime As Long
         Dim EndTime As Long
         Dim TimeOver As Boolean = False
@@ -289,17 +289,17 @@ Public Shared Function QueryPerformanceFrequency(ByRef X As Long) As Short
                 count = BytesToRead
             Loop
             ReadIncomBytes(inbyte)
-            Sucess = True
+            Success = True
         Else
-            Sucess = False
+            Success = False
         End If
-        Return Sucess
+        Return Success
     End Function
 
 
     Public Function SendQuery(ByVal Command As String, ByRef inString As String, Optional ByVal Delay_mS As Long = 50, Optional ByVal EOFChar As Char = ControlChars.Cr, Optional ByVal TimeOut_S As Integer = 1) As Boolean
         Dim count As Integer = 0
-        Dim Sucess As Boolean = False
+        Dim Success As Boolean = False
         Dim StartTime, EndTime As Long
         Dim TimeOver As Boolean = False
         Dim ReadString As String = ""
@@ -323,23 +323,23 @@ Public Shared Function QueryPerformanceFrequency(ByRef X As Long) As Short
 
                 ' Picks up any bytes that arrived after the terminator was seen.
                 ReadString &= ReadExisting()
-                Sucess = True
+                Success = True
             Else
-                Sucess = False
+                Success = False
             End If
         Catch ex As Exception
             ErrMessage.Message &= ex.Message
-            Sucess = False
+            Success = False
             ' Errors are recorded and then rethrown, so callers still see them.
             Throw ex
         End Try
         inString = ReadString
-        Return Sucess
+        Return Success
     End Function
     Public Function GetIDN() As String
         Dim sInput As String = ""
         If Not IsOpen Then Throw New Exception("Serialport Closed")
-        Dim Sucess As Boolean = SendQuery("*IDN?", sInput, 50, vbCr, 1)
+        Dim Success As Boolean = SendQuery("*IDN?", sInput, 50, vbCr, 1)
         Return sInput
 
     End Function

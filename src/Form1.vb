@@ -45,7 +45,7 @@ Public Class Form1
     Public EndPosition As Integer = 0
     Public DrawSubGrid As Boolean = True
     Public g As Graphics
-    Public ShowSampleRae As Boolean = True
+    Public ShowSampleRate As Boolean = True
     Public ShowSelectAFG As Boolean = True
     Public Bipolar_AMI_Last1Level As Double = -DefaultVpp
     Public Pseudoternary_Last0Level As Double = -DefaultVpp
@@ -59,7 +59,7 @@ Public Class Form1
         DrawGraphic()
 
         If CopyPts Is Nothing Then
-            mdiMain.PastToolStripButton.Enabled = False
+            mdiMain.PasteToolStripButton.Enabled = False
         End If
         mdiMain.ActiveFormToolStripLabel.Text = mdiMain.ActiveMdiChild.Text
 
@@ -104,7 +104,7 @@ Public Class Form1
         Next
         ActiveForm1 = Me
 
-        If ShowSampleRae Then
+        If ShowSampleRate Then
             dlgSampleRate.Show()
             dlgSampleRate.Owner = mdiMain
         End If
@@ -197,7 +197,7 @@ Public Class Form1
 
         ' Aims at about 100 x and 80 y subdivisions, with the spacing rounded to 0.1. Worked:
         ' EditWidth 1000 gives 10 and EditWidth 8 gives 0.1. Much smaller spans round the spacing
-        ' to 0, so the division counts below rely on spans of at least 8, the limit ZoomSubThreat
+        ' to 0, so the division counts below rely on spans of at least 8, the limit LimitZoom
         ' and ZoomToSelect apply.
         If XGridlineAuto Then XSubGridlineSpacing = (CInt((Math.Abs(Me.EditWidth / 100) * 10)) / 10)
         If YGridlineAuto Then YSubGridlineSpacing = (CInt((Math.Abs(Me.EditHeight / 80) * 10)) / 10)
@@ -412,17 +412,17 @@ Public Class Form1
 
             mdiMain.CopyToolStripMenuItem.Enabled = True
             mdiMain.CopyToolStripButton.Enabled = True
-            mdiMain.EableMathFunction(True)
+            mdiMain.EnableMathFunction(True)
         Else
             mdiMain.CutToolStripButton.Enabled = False
             mdiMain.CutToolStripMenuItem.Enabled = False
             mdiMain.CopyToolStripButton.Enabled = False
             mdiMain.CopyToolStripMenuItem.Enabled = False
-            mdiMain.EableMathFunction(False)
+            mdiMain.EnableMathFunction(False)
         End If
 
         If Not (CopyPts Is Nothing) Then
-            mdiMain.PastToolStripButton.Enabled = True
+            mdiMain.PasteToolStripButton.Enabled = True
             mdiMain.PasteToolStripMenuItem.Enabled = True
         End If
 
@@ -893,7 +893,7 @@ Public Class Form1
             If EditTop > DefaultVpp Then EditTop = DefaultVpp
             If EditTop - EditHeight < -DefaultVpp Then EditHeight = EditTop + DefaultVpp
             If EditTop - EditHeight > DefaultVpp Then EditHeight = EditTop - DefaultVpp
-            ' The grid needs spans of at least 8, as ZoomSubThreat keeps them.
+            ' The grid needs spans of at least 8, as LimitZoom keeps them.
             If EditWidth < 8 Then EditWidth = 8
             If EditHeight < 8 Then EditHeight = 8
 
@@ -915,7 +915,7 @@ Public Class Form1
         EditWidth = Int(EditWidth / 2)
         EditHeight = Int(EditHeight * 0.8 * 1000) / 1000
 
-        ZoomSubThreat()
+        LimitZoom()
         SaveToUndo()
         RedrawForm()
     End Sub
@@ -927,12 +927,12 @@ Public Class Form1
         EditWidth = Int(EditWidth * 2)
         EditHeight = Int(EditHeight * 1.2 * 1000) / 1000
 
-        ZoomSubThreat()
+        LimitZoom()
         SaveToUndo()
         RedrawForm()
     End Sub
 
-    Private Sub ZoomSubThreat()
+    Private Sub LimitZoom()
 
         ' Limits the size first, then centres, then shifts the view back inside the range without
         ' changing its size.

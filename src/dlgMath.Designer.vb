@@ -30,7 +30,7 @@ Partial Class dlgMath
         Me.cboOperate = New System.Windows.Forms.ComboBox()
         Me.picOper2 = New System.Windows.Forms.PictureBox()
         Me.btnFromStd = New System.Windows.Forms.Button()
-        Me.btnFormMem = New System.Windows.Forms.Button()
+        Me.btnFromMem = New System.Windows.Forms.Button()
         Me.Label1 = New System.Windows.Forms.Label()
         Me.chkFitAmp = New System.Windows.Forms.CheckBox()
         Me.chkMathSize = New System.Windows.Forms.CheckBox()
@@ -118,14 +118,14 @@ Partial Class dlgMath
         Me.btnFromStd.Text = "Standard"
         Me.btnFromStd.UseVisualStyleBackColor = True
         '
-        'btnFormMem
+        'btnFromMem
         '
-        Me.btnFormMem.Location = New System.Drawing.Point(290, 231)
-        Me.btnFormMem.Name = "btnFormMem"
-        Me.btnFormMem.Size = New System.Drawing.Size(70, 29)
-        Me.btnFormMem.TabIndex = 7
-        Me.btnFormMem.Text = "Memory"
-        Me.btnFormMem.UseVisualStyleBackColor = True
+        Me.btnFromMem.Location = New System.Drawing.Point(290, 231)
+        Me.btnFromMem.Name = "btnFromMem"
+        Me.btnFromMem.Size = New System.Drawing.Size(70, 29)
+        Me.btnFromMem.TabIndex = 7
+        Me.btnFromMem.Text = "Memory"
+        Me.btnFromMem.UseVisualStyleBackColor = True
         '
         'Label1
         '
@@ -194,7 +194,7 @@ Partial Class dlgMath
         Me.Controls.Add(Me.picOper2)
         Me.Controls.Add(Me.cboOperate)
         Me.Controls.Add(Me.btnFromStd)
-        Me.Controls.Add(Me.btnFormMem)
+        Me.Controls.Add(Me.btnFromMem)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.MaximizeBox = False
         Me.MinimizeBox = False
@@ -217,7 +217,7 @@ Partial Class dlgMath
     Friend WithEvents picOper1 As System.Windows.Forms.PictureBox
     Friend WithEvents cboOperate As System.Windows.Forms.ComboBox
     Friend WithEvents picOper2 As System.Windows.Forms.PictureBox
-    Friend WithEvents btnFormMem As System.Windows.Forms.Button
+    Friend WithEvents btnFromMem As System.Windows.Forms.Button
     Friend WithEvents btnFromStd As System.Windows.Forms.Button
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents chkFitAmp As System.Windows.Forms.CheckBox

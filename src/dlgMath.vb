@@ -64,9 +64,9 @@ Public Class dlgMath
 
         ' The Memory source is offered only when copied points exist.
         If CopyPts IsNot Nothing Then
-            btnFormMem.Enabled = True
+            btnFromMem.Enabled = True
         Else
-            btnFormMem.Enabled = False
+            btnFromMem.Enabled = False
         End If
 
         'canvas
@@ -171,7 +171,7 @@ Public Class dlgMath
             Case 2 'multiply
                 Waveform_Multiply()
             Case 3 'absoulte
-                Wave_Absoluate()
+                Wave_Absolute()
             Case 4 'invert
                 Wave_Invert()
             Case 5 'mirror
@@ -278,7 +278,7 @@ Public Class dlgMath
         Next
     End Sub
 
-    Private Sub Wave_Absoluate()
+    Private Sub Wave_Absolute()
         Dim i As Integer
 
         'if OperResult is nothing
@@ -333,7 +333,7 @@ Public Class dlgMath
         Array.Copy(Oper2, Oper2Temp, Oper2.Length)
     End Sub
 
-    Private Sub btnFormMem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFormMem.Click
+    Private Sub btnFromMem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFromMem.Click
         ' Copies CopyPts so that resampling Oper2 leaves the memory data unchanged.
         ReDim Oper2(UBound(CopyPts, 1))
         Array.Copy(CopyPts, Oper2, Oper2.Length)

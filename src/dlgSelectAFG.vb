@@ -82,7 +82,7 @@ Public Class dlgSelectAFG
 
         ' dlgSampleRate reads selectvalue through afgselectvalue.
         afgselectvalue = Me
-        mdiMain.button1OK = False
+        mdiMain.SelectAFGOnNew = False
         mdiMain.ShowNewActiveForm(True)
         ' Menus and toolbars are enabled here, after the model limits are in place.
         mdiMain.MenuStrip1.Enabled = True

@@ -59,7 +59,7 @@ Public Class dlgWaveformSetting
     Dim MaxValue As Single                          ' 最大值
     Dim H() As Integer                              ' 巢狀分佈
     Dim HMax As Integer                             ' 最大值
-    Public chinese1 As String
+    Public TitlePrefix As String
     ' ===================================================
     Public Sub New()
 
@@ -825,11 +825,11 @@ Public Class dlgWaveformSetting
     ''' </summary>
     Private Sub dlgWaveformSetting_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
         If mdiMain.languageOK Then
-            chinese1 = "Waveform Setting (Sample Rate:"
+            TitlePrefix = "Waveform Setting (Sample Rate:"
         Else
-            chinese1 = "波形设置(采样率："
+            TitlePrefix = "波形设置(采样率："
         End If
-        If Not (ActiveForm1 Is Nothing) Then Me.Text = chinese1 + FormatNumber(ActiveForm1.SampleRate, 3, , , TriState.True) + "Hz)"
+        If Not (ActiveForm1 Is Nothing) Then Me.Text = TitlePrefix + FormatNumber(ActiveForm1.SampleRate, 3, , , TriState.True) + "Hz)"
     End Sub
 
     Private Sub picPreviewWave_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles picPreviewWave.Paint

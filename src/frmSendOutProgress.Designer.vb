@@ -23,7 +23,7 @@ Partial Class frmSendOutProgress
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.panelSend = New System.Windows.Forms.Panel
-        Me.nipSendMemory = New System.Windows.Forms.NumericUpDown
+        Me.nupSendMemory = New System.Windows.Forms.NumericUpDown
         Me.nupSendLength = New System.Windows.Forms.NumericUpDown
         Me.nupSendStartpoint = New System.Windows.Forms.NumericUpDown
         Me.ComboBox2 = New System.Windows.Forms.ComboBox
@@ -61,7 +61,7 @@ Partial Class frmSendOutProgress
         Me.Label16 = New System.Windows.Forms.Label
         Me.ProgressBar2 = New System.Windows.Forms.ProgressBar
         Me.panelSend.SuspendLayout()
-        CType(Me.nipSendMemory, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.nupSendMemory, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.nupSendLength, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.nupSendStartpoint, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.TableLayoutPanel1.SuspendLayout()
@@ -74,7 +74,7 @@ Partial Class frmSendOutProgress
         '
         'panelSend
         '
-        Me.panelSend.Controls.Add(Me.nipSendMemory)
+        Me.panelSend.Controls.Add(Me.nupSendMemory)
         Me.panelSend.Controls.Add(Me.nupSendLength)
         Me.panelSend.Controls.Add(Me.nupSendStartpoint)
         Me.panelSend.Controls.Add(Me.ComboBox2)
@@ -95,14 +95,14 @@ Partial Class frmSendOutProgress
         Me.panelSend.Size = New System.Drawing.Size(407, 213)
         Me.panelSend.TabIndex = 17
         '
-        'nipSendMemory
+        'nupSendMemory
         '
-        Me.nipSendMemory.Enabled = False
-        Me.nipSendMemory.Location = New System.Drawing.Point(81, 83)
-        Me.nipSendMemory.Maximum = New Decimal(New Integer() {1048576, 0, 0, 0})
-        Me.nipSendMemory.Name = "nipSendMemory"
-        Me.nipSendMemory.Size = New System.Drawing.Size(94, 21)
-        Me.nipSendMemory.TabIndex = 60
+        Me.nupSendMemory.Enabled = False
+        Me.nupSendMemory.Location = New System.Drawing.Point(81, 83)
+        Me.nupSendMemory.Maximum = New Decimal(New Integer() {1048576, 0, 0, 0})
+        Me.nupSendMemory.Name = "nupSendMemory"
+        Me.nupSendMemory.Size = New System.Drawing.Size(94, 21)
+        Me.nupSendMemory.TabIndex = 60
         '
         'nupSendLength
         '
@@ -468,7 +468,7 @@ Partial Class frmSendOutProgress
         Me.Text = "frmSendOutProgress"
         Me.panelSend.ResumeLayout(False)
         Me.panelSend.PerformLayout()
-        CType(Me.nipSendMemory, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.nupSendMemory, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.nupSendLength, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.nupSendStartpoint, System.ComponentModel.ISupportInitialize).EndInit()
         Me.TableLayoutPanel1.ResumeLayout(False)
@@ -518,5 +518,5 @@ Partial Class frmSendOutProgress
     Friend WithEvents Label12 As System.Windows.Forms.Label
     Friend WithEvents nupSendLength As System.Windows.Forms.NumericUpDown
     Friend WithEvents nupSendStartpoint As System.Windows.Forms.NumericUpDown
-    Friend WithEvents nipSendMemory As System.Windows.Forms.NumericUpDown
+    Friend WithEvents nupSendMemory As System.Windows.Forms.NumericUpDown
 End Class

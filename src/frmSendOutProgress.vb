@@ -138,7 +138,7 @@ Public Class frmSendOutProgress
             nupSendStartpoint.Value = 0
             nupSendLength.Value = SendOutWaveStopPoint - SendOutWaveStartPoint + 1
             nupSendStartpoint.Value = SendOutWaveStartPoint
-            nipSendMemory.Value = SendToMemoryAddress
+            nupSendMemory.Value = SendToMemoryAddress
 
         Else
             panelSend.Visible = False
@@ -177,7 +177,7 @@ Public Class frmSendOutProgress
         SendOutWaveStartPoint = Convert.ToInt64(nupSendStartpoint.Value)
         ' The stop point is inclusive. Example: start 100 and length 20 give stop 119.
         SendOutWaveStopPoint = Convert.ToInt64(nupSendLength.Value + nupSendStartpoint.Value - 1)
-        SendToMemoryAddress = Convert.ToInt64(nipSendMemory.Value)
+        SendToMemoryAddress = Convert.ToInt64(nupSendMemory.Value)
         Select Case afgselectvalue.selectvalue
             Case Is = 1
                 ' For selectvalue 1, the start must be 0 to 4094 and the inclusive stop at most
@@ -254,7 +254,7 @@ Public Class frmSendOutProgress
             Dim actionBar As Long
             Dim SendTimeSpend As Integer
             Dim SendTimeSpend1 As Integer
-            Dim Vents As Integer
+            Dim BytesSent As Integer
             Dim BytesPerPacket As Integer
             Dim Progress As Double
             InterruptSend = False
@@ -379,7 +379,7 @@ Public Class frmSendOutProgress
                             Case "RS232", "USB"
                                 'Send waveform to AFG
 
-                                Vents = 0
+                                BytesSent = 0
                                 BytesPerPacket = 4000
                                 Progress = 0
 
@@ -399,20 +399,20 @@ Public Class frmSendOutProgress
                                 SendTimeSpend = 10000
                                 actionBar = timeGetTime()
 
-                                Do While Vents < cmdByte.Length And Not InterruptSend
+                                Do While BytesSent < cmdByte.Length And Not InterruptSend
 
                                     ' Trims the last packet so Write never reads past the end of
                                     ' cmdByte.
-                                    If Vents + BytesPerPacket >= cmdByte.Length Then
-                                        BytesPerPacket = cmdByte.Length - Vents
+                                    If BytesSent + BytesPerPacket >= cmdByte.Length Then
+                                        BytesPerPacket = cmdByte.Length - BytesSent
                                     End If
 
-                                    AFG.Write(cmdByte, Vents, BytesPerPacket)
+                                    AFG.Write(cmdByte, BytesSent, BytesPerPacket)
 
-                                    Vents = Vents + BytesPerPacket
+                                    BytesSent = BytesSent + BytesPerPacket
                                     ' Progress restarts at 0 for every section, so the bar sweeps
                                     ' 0 to 100 once per section.
-                                    Progress = (Vents * 100) / (cmdByte.Length)
+                                    Progress = (BytesSent * 100) / (cmdByte.Length)
 
                                     If Progress > ProgressBar1.Maximum Then Progress = ProgressBar1.Maximum
                                     ProgressBar1.Value = Progress
@@ -526,7 +526,7 @@ Public Class frmSendOutProgress
             Dim actionBar As Integer
             Dim SendTimeSpend As Integer
             Dim SendTimeSpend1 As Integer
-            Dim Vents As Integer
+            Dim BytesSent As Integer
             Dim BytesPerPacket As Integer
             Dim SectionIndex As Long
 
@@ -1155,14 +1155,14 @@ Public Class frmSendOutProgress
         End If
 
         ' In the same way, keeps memory address + length within DefaultPoints.
-        If Convert.ToDouble(nipSendMemory.Value + nupSendLength.Value) > DefaultPoints Then
-            nipSendMemory.Value = DefaultPoints - nupSendLength.Value
+        If Convert.ToDouble(nupSendMemory.Value + nupSendLength.Value) > DefaultPoints Then
+            nupSendMemory.Value = DefaultPoints - nupSendLength.Value
         End If
     End Sub
 
-    Private Sub nipSendMemory_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles nipSendMemory.ValueChanged
-        If Convert.ToDouble(nipSendMemory.Value + nupSendLength.Value) > DefaultPoints Then
-            nipSendMemory.Value = DefaultPoints - nupSendLength.Value
+    Private Sub nupSendMemory_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles nupSendMemory.ValueChanged
+        If Convert.ToDouble(nupSendMemory.Value + nupSendLength.Value) > DefaultPoints Then
+            nupSendMemory.Value = DefaultPoints - nupSendLength.Value
         End If
     End Sub
 End Class

@@ -211,7 +211,7 @@ Partial Public Class mdiMain
     ''' <summary>
     ''' Enables or disables the six math items as a group. Expand to Fit is left as it is.
     ''' </summary>
-    Public Sub EableMathFunction(ByVal En As Boolean)
+    Public Sub EnableMathFunction(ByVal En As Boolean)
         If En Then
             AddToolStripMenuItem.Enabled = True
             SubtractToolStripMenuItem.Enabled = True

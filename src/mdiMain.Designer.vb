@@ -97,15 +97,15 @@ Partial Class mdiMain
         Me.ToolStripSeparator25 = New System.Windows.Forms.ToolStripSeparator
         Me.OptionsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.MachineSampleRateToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
-        Me.ApplicatiToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.ApplicationsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ResponseWithGDSToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ToolStripSeparator18 = New System.Windows.Forms.ToolStripSeparator
         Me.AppOptionsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.SelectAFGToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
-        Me.LangrageToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.LanguageToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.EnglishToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
-        Me.ChinesesimpleToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
-        Me.ChinesefanToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.ChineseSimplifiedToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.ChineseTraditionalToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ToolsMenu = New System.Windows.Forms.ToolStripMenuItem
         Me.ToolStripMenuItem4 = New System.Windows.Forms.ToolStripMenuItem
         Me.ToolStripMenuItem8 = New System.Windows.Forms.ToolStripSeparator
@@ -162,7 +162,7 @@ Partial Class mdiMain
         Me.EditToolStrip = New System.Windows.Forms.ToolStrip
         Me.CutToolStripButton = New System.Windows.Forms.ToolStripButton
         Me.CopyToolStripButton = New System.Windows.Forms.ToolStripButton
-        Me.PastToolStripButton = New System.Windows.Forms.ToolStripButton
+        Me.PasteToolStripButton = New System.Windows.Forms.ToolStripButton
         Me.UndoToolStripButton = New System.Windows.Forms.ToolStripButton
         Me.RedoToolStripButton = New System.Windows.Forms.ToolStripButton
         Me.ToolStripSeparator11 = New System.Windows.Forms.ToolStripSeparator
@@ -204,7 +204,7 @@ Partial Class mdiMain
         '
         'MenuStrip1
         '
-        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FileMenu, Me.EditMenu, Me.WaveformMenu, Me.ViewMenu, Me.ToolStripMenuItem1, Me.SetupToolStripMenuItem, Me.ApplicatiToolStripMenuItem, Me.ToolsMenu, Me.WindowsMenu, Me.HelpMenu})
+        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FileMenu, Me.EditMenu, Me.WaveformMenu, Me.ViewMenu, Me.ToolStripMenuItem1, Me.SetupToolStripMenuItem, Me.ApplicationsToolStripMenuItem, Me.ToolsMenu, Me.WindowsMenu, Me.HelpMenu})
         Me.MenuStrip1.Location = New System.Drawing.Point(0, 0)
         Me.MenuStrip1.MdiWindowListItem = Me.WindowsMenu
         Me.MenuStrip1.Name = "MenuStrip1"
@@ -781,12 +781,12 @@ Partial Class mdiMain
         Me.MachineSampleRateToolStripMenuItem.Size = New System.Drawing.Size(202, 22)
         Me.MachineSampleRateToolStripMenuItem.Text = "Machine Sample Rate"
         '
-        'ApplicatiToolStripMenuItem
+        'ApplicationsToolStripMenuItem
         '
-        Me.ApplicatiToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ResponseWithGDSToolStripMenuItem, Me.ToolStripSeparator18, Me.AppOptionsToolStripMenuItem, Me.SelectAFGToolStripMenuItem, Me.LangrageToolStripMenuItem})
-        Me.ApplicatiToolStripMenuItem.Name = "ApplicatiToolStripMenuItem"
-        Me.ApplicatiToolStripMenuItem.Size = New System.Drawing.Size(107, 21)
-        Me.ApplicatiToolStripMenuItem.Text = "Applications(&A)"
+        Me.ApplicationsToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ResponseWithGDSToolStripMenuItem, Me.ToolStripSeparator18, Me.AppOptionsToolStripMenuItem, Me.SelectAFGToolStripMenuItem, Me.LanguageToolStripMenuItem})
+        Me.ApplicationsToolStripMenuItem.Name = "ApplicationsToolStripMenuItem"
+        Me.ApplicationsToolStripMenuItem.Size = New System.Drawing.Size(107, 21)
+        Me.ApplicationsToolStripMenuItem.Text = "Applications(&A)"
         '
         'ResponseWithGDSToolStripMenuItem
         '
@@ -814,13 +814,13 @@ Partial Class mdiMain
         Me.SelectAFGToolStripMenuItem.Size = New System.Drawing.Size(200, 22)
         Me.SelectAFGToolStripMenuItem.Text = "Select Instrument"
         '
-        'LangrageToolStripMenuItem
+        'LanguageToolStripMenuItem
         '
-        Me.LangrageToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.EnglishToolStripMenuItem, Me.ChinesesimpleToolStripMenuItem, Me.ChinesefanToolStripMenuItem})
-        Me.LangrageToolStripMenuItem.Name = "LangrageToolStripMenuItem"
-        Me.LangrageToolStripMenuItem.Size = New System.Drawing.Size(200, 22)
-        Me.LangrageToolStripMenuItem.Text = "Language"
-        Me.LangrageToolStripMenuItem.Visible = False
+        Me.LanguageToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.EnglishToolStripMenuItem, Me.ChineseSimplifiedToolStripMenuItem, Me.ChineseTraditionalToolStripMenuItem})
+        Me.LanguageToolStripMenuItem.Name = "LanguageToolStripMenuItem"
+        Me.LanguageToolStripMenuItem.Size = New System.Drawing.Size(200, 22)
+        Me.LanguageToolStripMenuItem.Text = "Language"
+        Me.LanguageToolStripMenuItem.Visible = False
         '
         'EnglishToolStripMenuItem
         '
@@ -828,18 +828,18 @@ Partial Class mdiMain
         Me.EnglishToolStripMenuItem.Size = New System.Drawing.Size(191, 22)
         Me.EnglishToolStripMenuItem.Text = "English"
         '
-        'ChinesesimpleToolStripMenuItem
+        'ChineseSimplifiedToolStripMenuItem
         '
-        Me.ChinesesimpleToolStripMenuItem.Name = "ChinesesimpleToolStripMenuItem"
-        Me.ChinesesimpleToolStripMenuItem.Size = New System.Drawing.Size(191, 22)
-        Me.ChinesesimpleToolStripMenuItem.Text = "Chinese(Simplified)"
+        Me.ChineseSimplifiedToolStripMenuItem.Name = "ChineseSimplifiedToolStripMenuItem"
+        Me.ChineseSimplifiedToolStripMenuItem.Size = New System.Drawing.Size(191, 22)
+        Me.ChineseSimplifiedToolStripMenuItem.Text = "Chinese(Simplified)"
         '
-        'ChinesefanToolStripMenuItem
+        'ChineseTraditionalToolStripMenuItem
         '
-        Me.ChinesefanToolStripMenuItem.Name = "ChinesefanToolStripMenuItem"
-        Me.ChinesefanToolStripMenuItem.Size = New System.Drawing.Size(191, 22)
-        Me.ChinesefanToolStripMenuItem.Text = "Chinese(Traditional)"
-        Me.ChinesefanToolStripMenuItem.Visible = False
+        Me.ChineseTraditionalToolStripMenuItem.Name = "ChineseTraditionalToolStripMenuItem"
+        Me.ChineseTraditionalToolStripMenuItem.Size = New System.Drawing.Size(191, 22)
+        Me.ChineseTraditionalToolStripMenuItem.Text = "Chinese(Traditional)"
+        Me.ChineseTraditionalToolStripMenuItem.Visible = False
         '
         'ToolsMenu
         '
@@ -1306,7 +1306,7 @@ Partial Class mdiMain
         '
         Me.EditToolStrip.BackColor = System.Drawing.Color.White
         Me.EditToolStrip.ImageScalingSize = New System.Drawing.Size(32, 32)
-        Me.EditToolStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.CutToolStripButton, Me.CopyToolStripButton, Me.PastToolStripButton, Me.UndoToolStripButton, Me.RedoToolStripButton, Me.ToolStripSeparator11, Me.CursorToolStripButton, Me.ClearToolStripButton})
+        Me.EditToolStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.CutToolStripButton, Me.CopyToolStripButton, Me.PasteToolStripButton, Me.UndoToolStripButton, Me.RedoToolStripButton, Me.ToolStripSeparator11, Me.CursorToolStripButton, Me.ClearToolStripButton})
         Me.EditToolStrip.Location = New System.Drawing.Point(0, 142)
         Me.EditToolStrip.Name = "EditToolStrip"
         Me.EditToolStrip.RenderMode = System.Windows.Forms.ToolStripRenderMode.System
@@ -1336,16 +1336,16 @@ Partial Class mdiMain
         Me.CopyToolStripButton.Text = "Copy"
         Me.CopyToolStripButton.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
         '
-        'PastToolStripButton
+        'PasteToolStripButton
         '
-        Me.PastToolStripButton.BackColor = System.Drawing.Color.White
-        Me.PastToolStripButton.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
-        Me.PastToolStripButton.Image = CType(resources.GetObject("PastToolStripButton.Image"), System.Drawing.Image)
-        Me.PastToolStripButton.ImageTransparentColor = System.Drawing.Color.Violet
-        Me.PastToolStripButton.Name = "PastToolStripButton"
-        Me.PastToolStripButton.Size = New System.Drawing.Size(36, 36)
-        Me.PastToolStripButton.Text = "Past"
-        Me.PastToolStripButton.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        Me.PasteToolStripButton.BackColor = System.Drawing.Color.White
+        Me.PasteToolStripButton.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.PasteToolStripButton.Image = CType(resources.GetObject("PasteToolStripButton.Image"), System.Drawing.Image)
+        Me.PasteToolStripButton.ImageTransparentColor = System.Drawing.Color.Violet
+        Me.PasteToolStripButton.Name = "PasteToolStripButton"
+        Me.PasteToolStripButton.Size = New System.Drawing.Size(36, 36)
+        Me.PasteToolStripButton.Text = "Past"
+        Me.PasteToolStripButton.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
         '
         'UndoToolStripButton
         '

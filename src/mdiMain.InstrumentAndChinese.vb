@@ -266,7 +266,7 @@ Partial Public Class mdiMain
     ''' captions of the dialogs directly, so they appear in Chinese even if they are opened later. A
     ''' control added to any of these forms needs a line here to be translated.
     ''' </summary>
-    Private Sub ChinesesimpleToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ChinesesimpleToolStripMenuItem.Click
+    Private Sub ChineseSimplifiedToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ChineseSimplifiedToolStripMenuItem.Click
         ' Other handlers read this flag to pick the language of their messages.
         languageOK = False
 
@@ -327,15 +327,15 @@ Partial Public Class mdiMain
         SetupToolStripMenuItem.Text = "安装(&S)"
         ConfigIOToolStripMenuItem.Text = "I/O配置"
         MachineSampleRateToolStripMenuItem.Text = "仪器采样率"
-        ApplicatiToolStripMenuItem.Text = "应用(&A)"
+        ApplicationsToolStripMenuItem.Text = "应用(&A)"
         ResponseWithGDSToolStripMenuItem.Text = "响应(GDS)"
         OptionsToolStripMenuItem.Text = "操作"
         SelectAFGToolStripMenuItem.Text = "选择型号"
 
-        LangrageToolStripMenuItem.Text = "语言"
+        LanguageToolStripMenuItem.Text = "语言"
         EnglishToolStripMenuItem.Text = "英语"
-        ChinesesimpleToolStripMenuItem.Text = "汉语(简体)"
-        ChinesefanToolStripMenuItem.Text = "Chinese(Traditional)"
+        ChineseSimplifiedToolStripMenuItem.Text = "汉语(简体)"
+        ChineseTraditionalToolStripMenuItem.Text = "Chinese(Traditional)"
 
         WindowsMenu.Text = "窗口(&W)"
         CascadeToolStripMenuItem.Text = "层叠(&C)"
@@ -370,7 +370,7 @@ Partial Public Class mdiMain
         PrintToolStripButton.ToolTipText = "打印"
         CutToolStripButton.ToolTipText = "剪切"
         CopyToolStripButton.ToolTipText = "复制"
-        PastToolStripButton.ToolTipText = "粘贴"
+        PasteToolStripButton.ToolTipText = "粘贴"
         UndoToolStripButton.ToolTipText = "撤销"
         RedoToolStripButton.ToolTipText = "重复"
         CursorToolStripButton.ToolTipText = "游标"
@@ -409,7 +409,7 @@ Partial Public Class mdiMain
         dlgMath.Label2.Text = "操作"
         dlgMath.chkMathSize.Text = "函数大小"
         dlgMath.chkFitAmp.Text = "放大器"
-        dlgMath.btnFormMem.Text = "存储"
+        dlgMath.btnFromMem.Text = "存储"
         dlgMath.btnFromStd.Text = "标准"
         dlgMath.OK_Button.Text = "是"
         dlgMath.Cancel_Button.Text = "取消"

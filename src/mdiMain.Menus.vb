@@ -20,7 +20,7 @@ Partial Public Class mdiMain
   ''' When True, New goes through the instrument selection dialog. Otherwise it opens a child window
   ''' directly.
   ''' </summary>
-  Public button1OK As Boolean = True
+  Public SelectAFGOnNew As Boolean = True
 #End Region
 
   Public Sub New()
@@ -51,7 +51,7 @@ Partial Public Class mdiMain
   End Sub
 
   Sub ShowNewForm(ByVal sender As Object, ByVal e As System.EventArgs) Handles NewToolStripMenuItem.Click, NewToolStripButton.Click
-    If button1OK Then
+    If SelectAFGOnNew Then
       dlgSelectAFG.Show()
       ' The dialog is shown modeless. Setting Owner keeps it above the main window.
       dlgSelectAFG.Owner = Me
@@ -70,7 +70,7 @@ Partial Public Class mdiMain
     m_ChildFormNumber = m_ChildFormNumber + 1
     ' Set the caption to differentiate between windows.
     ChildForm.Text = "Wave Form " & m_ChildFormNumber
-    ChildForm.ShowSampleRae = ShowSample
+    ChildForm.ShowSampleRate = ShowSample
     ChildForm.Show()
     ' Lets the new child finish showing and painting before the caller continues.
     Application.DoEvents()
@@ -110,7 +110,7 @@ Partial Public Class mdiMain
         WaveForm.Text = "Wave Form " & m_ChildFormNumber
         ' The sample rate comes from the file, so both start-up flags are cleared here.
         WaveForm.ShowSelectAFG = False
-        WaveForm.ShowSampleRae = False
+        WaveForm.ShowSampleRate = False
         WaveForm.SampleRate = SRate
         WaveForm.Show()
         ' The file name replaces the numbered caption, but the window number is still used up.
@@ -190,7 +190,7 @@ Partial Public Class mdiMain
   End Sub
 
 
-  Private Sub ExitToolsStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExitToolStripMenuItem.Click
+  Private Sub ExitToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExitToolStripMenuItem.Click
     Application.Exit()
   End Sub
 
@@ -199,7 +199,7 @@ Partial Public Class mdiMain
     ToolStrip1.Visible = ToolBarToolStripMenuItem.Checked
   End Sub
 
-  Private Sub ViewToolsToolStripMenuItem_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles WaveFormToolsToolStripMenuItem.CheckedChanged
+  Private Sub WaveFormToolsToolStripMenuItem_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles WaveFormToolsToolStripMenuItem.CheckedChanged
     WaveFormToolsToolStrip.Visible = WaveFormToolsToolStripMenuItem.Checked
   End Sub
 
@@ -310,7 +310,7 @@ Partial Public Class mdiMain
   End Sub
 
 
-  Private Sub ZoomToolStripButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ViewAllToolStripMenuItem.Click, ViewAllToolStripButton.Click
+  Private Sub ViewAllToolStripButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ViewAllToolStripMenuItem.Click, ViewAllToolStripButton.Click
     If ActiveMdiChild Is Nothing Then Exit Sub
     ActiveForm1.ViewAll()
   End Sub
@@ -485,7 +485,7 @@ Partial Public Class mdiMain
   End Sub
 
 
-  Private Sub ExpFailToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExpFallToolStripMenuItem.Click, ExpFallToolStripButton.Click
+  Private Sub ExpFallToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExpFallToolStripMenuItem.Click, ExpFallToolStripButton.Click
     dlgWaveformSetting.cboWaveform.SelectedIndex = WaveForms.ExpFall
     dlgWaveformSetting.ShowDialog(Me)
   End Sub
@@ -548,7 +548,7 @@ Partial Public Class mdiMain
   End Sub
 
 
-  Private Sub PastToolStripButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PasteToolStripMenuItem.Click, PastToolStripButton.Click
+  Private Sub PasteToolStripButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PasteToolStripMenuItem.Click, PasteToolStripButton.Click
     If ActiveMdiChild Is Nothing Then Exit Sub
     ActiveForm1.PasteWave(CopyPts, True)
   End Sub

@@ -93,7 +93,7 @@ Partial Public Class mdiMain
     Friend WithEvents DownToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator17 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents PeriodOrNumberToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ApplicatiToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ApplicationsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ResponseWithGDSToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator18 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents AppOptionsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
@@ -112,10 +112,10 @@ Partial Public Class mdiMain
     ''' Any Handles clause must use this exact spelling. Renaming the field means updating every
     ''' clause that names it.
     ''' </summary>
-    Friend WithEvents PastToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents PasteToolStripButton As System.Windows.Forms.ToolStripButton
     Friend WithEvents UndoToolStripButton As System.Windows.Forms.ToolStripButton
     Friend WithEvents RedoToolStripButton As System.Windows.Forms.ToolStripButton
-    Friend WithEvents ChinesefanToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ChineseTraditionalToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
 
     'Declarations
     Private m_ChildFormNumber As Integer

@@ -125,7 +125,7 @@ Public Class InstrumentTests
         Choose(Function() mdiMain.USBToolStripMenuItem, "/dev/ttyUSB0")
         Send(Sub()
                  Assert.Equal(5000, frmSendOutProgress.nupSendLength.Value)
-                 Assert.Equal(100, frmSendOutProgress.nipSendMemory.Value)
+                 Assert.Equal(100, frmSendOutProgress.nupSendMemory.Value)
              End Sub)
         Assert.Equal(Wave.Skip(100).Take(5000), Memory(100, 5000))
     End Sub

@@ -32,7 +32,7 @@ Public Class MathTests
                 W.CopyWave()
                 SelectRange(9, 10)
             End Sub)
-        Operate(mdiMain.AddToolStripMenuItem, Sub() dlgMath.btnFormMem.PerformClick())
+        Operate(mdiMain.AddToolStripMenuItem, Sub() dlgMath.btnFromMem.PerformClick())
         Run(Sub()
                 Assert.Equal({100.0, 200, 150, 50, 50}, W.Pts.Skip(8).Take(5).ToArray())
                 SelectRange(8, 11)
@@ -81,7 +81,7 @@ Public Class MathTests
         ' result into 0.
         Operate(mdiMain.AddToolStripMenuItem, Sub()
                                                   dlgMath.chkMathSize.Checked = True
-                                                  dlgMath.btnFormMem.PerformClick()
+                                                  dlgMath.btnFromMem.PerformClick()
                                               End Sub)
         Run(Sub()
                 Assert.Equal({10 + CopyPts(0), 10 + CopyPts(0)}, W.Pts.Take(2))
@@ -112,7 +112,7 @@ Public Class MathTests
     Public Sub LanguageSwitchesCaptionsAndMessages()
         StartWith("AFG3000(single)")
         Run(Sub()
-                mdiMain.ChinesesimpleToolStripMenuItem.PerformClick()
+                mdiMain.ChineseSimplifiedToolStripMenuItem.PerformClick()
                 Assert.False(mdiMain.languageOK)
                 Assert.Equal("文件(&F)", mdiMain.FileMenu.Text)
                 Assert.Equal("网格", dlgGridlines.Text)
