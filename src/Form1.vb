@@ -1363,7 +1363,7 @@ Public Class Form1
         ' treated as empty as well.
         ReDim TmpPts(AT)
         For k1 = 0 To UBound(TmpPts)
-            TmpPts(k1) = -9999
+            TmpPts(k1) = BlankPointValue
         Next
 
         ' Upsampling places source sample k1 at index k1 * XIndex (rounded) and pins the last
@@ -1380,14 +1380,14 @@ Public Class Form1
                 End If
             Next
 
-            If (TmpPts(UBound(TmpPts)) = -9999) Then
+            If (TmpPts(UBound(TmpPts)) = BlankPointValue) Then
                 k2 = UBound(TmpPts)
-                Do While (TmpPts(k2) = -9999)
+                Do While (TmpPts(k2) = BlankPointValue)
                     k2 -= 1
                 Loop
                 Temp2 = k2
                 k2 = k2 - 1
-                Do While (TmpPts(k2) = -9999)
+                Do While (TmpPts(k2) = BlankPointValue)
                     k2 -= 1
                 Loop
                 Temp1 = k2
@@ -1399,18 +1399,18 @@ Public Class Form1
             ' Each run of empty slots is filled between the known value just before it and the
             ' first known value after it.
             Do While k1 <= UBound(TmpPts)
-                If TmpPts(k1) = -9999 Then
+                If TmpPts(k1) = BlankPointValue Then
                     k2 = k1 : Temp1 = k1 - 1 : Interp = TmpPts(Temp1)
-                    Do While ((k2 < UBound(TmpPts)) And (TmpPts(k2) = -9999))
+                    Do While ((k2 < UBound(TmpPts)) And (TmpPts(k2) = BlankPointValue))
                         k2 += 1
                     Loop
 
-                    If (TmpPts(k2) <> -9999) Then
+                    If (TmpPts(k2) <> BlankPointValue) Then
                         Temp2 = k2 : Interp2 = TmpPts(Temp2)
                     End If
                     k2 = k1
                     Do While (k2 <= UBound(TmpPts))
-                        If TmpPts(k2) <> -9999 Then
+                        If TmpPts(k2) <> BlankPointValue Then
                             Exit Do
                         End If
                         TmpPts(k2) = InterpolateY(Temp1, Interp, Temp2, Interp2, k2)

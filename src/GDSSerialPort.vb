@@ -532,14 +532,13 @@ Public Class GDSSerialPort
             'Refresh read buffer
             Select Case ProductSeries
 
-                ' Case numbers are SeriesName values in declaration order: 1 is GDS2000, 2
-                ' GDS1000, 3 GDS1000A. GDS3000 and -1 send no length command.
-                Case 2
+                ' GDS3000 and -1 send no length command.
+                Case SeriesName.GDS1000
                     SerialPort1.Write(":ACQuire:LENGth 0" & vbCrLf)
-                Case 3 'GDS-1000a
+                Case SeriesName.GDS1000A
                     SerialPort1.Write(":ACQuire:LENGth 0" & vbCrLf)
 
-                Case 1
+                Case SeriesName.GDS2000
                     SerialPort1.Write(":ACQuire:LENGth 1" & vbCrLf)
                 Case SeriesName.GDS800
 
@@ -579,7 +578,7 @@ Public Class GDSSerialPort
                         ' buffer.
                         HeaderLength = 2 + xx + 4 + 1 + 3
                         For k = 2 To xx + 2 - 1
-                            tmp = tmp & CStr(Chr(ClearBuffer(k)))
+                            tmp = tmp & Chr(ClearBuffer(k))
                         Next
                         Length = Val(tmp)
                         ' Each sample is two bytes, so the eight non-sample bytes are removed
@@ -594,9 +593,9 @@ Public Class GDSSerialPort
                 End If
                 Dim CurTime As Long
                 CurTime = timeGetTime
-                Debug.Print("讀回 => " & CStr(TotalReadBytes) & " / " & RdByte.Length)
+                Debug.Print("讀回 => " & TotalReadBytes & " / " & RdByte.Length)
                 If Math.Abs(CurTime - StartTime) > 30000 Then
-                    Debug.Print("共執迴圈 " & CStr(k) & " 次 , " & CStr(Math.Abs(CurTime - StartTime)))
+                    Debug.Print("共執迴圈 " & k & " 次 , " & Math.Abs(CurTime - StartTime))
                     SelfCauseTimeOut = True
                 End If
                 k += 1

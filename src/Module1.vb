@@ -100,9 +100,8 @@ Module Module1
             ' the old pixels.
             Gr.CompositingMode = Drawing2D.CompositingMode.SourceCopy
             Select Case BlendOp
-                ' Equal to BlendOperation.SourceCopy only because that member is 1. This is the
-                ' one branch that draws straight from the source and leaves Result as Nothing.
-                Case 1 ' SourceCopy
+                ' The one branch that draws straight from the source and leaves Result as Nothing.
+                Case BlendOperation.SourceCopy
                     Gr.DrawImage(srcImage, _
                         New Rectangle(destX, destY, destWidth, destHeight), _
                         srcX, srcY, destWidth, destHeight, GraphicsUnit.Pixel)

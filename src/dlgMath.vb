@@ -320,7 +320,7 @@ Public Class dlgMath
     End Sub
 
     Private Sub btnFromStd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFromStd.Click
-        dlgWaveformSetting.cboWaveform.SelectedIndex = 0
+        dlgWaveformSetting.cboWaveform.SelectedIndex = WaveForms.Sine
         ' The standard-waveform dialog is preset to Oper1's point count.
         dlgWaveformSetting.nupdnPoint.Value = UBound(Oper1, 1) + 1
         ' Cleared while the dialog is open: under Mono this dialog repaints while Waveform Setting
@@ -371,7 +371,7 @@ Public Class dlgMath
                 For i = 0 To UBound(Oper2, 1)
                     ' -9999 marks slots not yet filled. It lies outside the ±DefaultVpp range, so
                     ' a real sample of exactly -9999 would be taken as empty.
-                    Oper2(i) = -9999  'default value(no this data)[-9999 out of VPP]
+                    Oper2(i) = BlankPointValue  'default value(no this data)[-9999 out of VPP]
                 Next
 
                 'START CALC---------------------------------------------------------
@@ -389,17 +389,17 @@ Public Class dlgMath
                     Next
 
                     'if rear point is empty
-                    If Oper2(UBound(Oper2, 1)) = -9999 Then
+                    If Oper2(UBound(Oper2, 1)) = BlankPointValue Then
                         ' Fills the last slot from the last two filled slots, so the gap loop
                         ' below always finds a filled slot after every gap.
                         j = UBound(Oper2, 1)
-                        Do Until Oper2(j) <> -9999
+                        Do Until Oper2(j) <> BlankPointValue
                             j = j - 1
                         Loop
 
                         x2 = j
                         j = j - 1
-                        Do Until Oper2(j) <> -9999
+                        Do Until Oper2(j) <> BlankPointValue
                             j = j - 1
                         Loop
 
@@ -415,21 +415,21 @@ Public Class dlgMath
                     ' zero. Each run of empty slots is filled between its neighbours, and scanning
                     ' resumes after the run.
                     Do While i <= UBound(Oper2, 1)
-                        If Oper2(i) = -9999 Then
+                        If Oper2(i) = BlankPointValue Then
                             j = i
                             x1 = i - 1
                             y1 = Oper2(x1)
-                            Do Until j >= UBound(Oper2, 1) Or Oper2(j) <> -9999
+                            Do Until j >= UBound(Oper2, 1) Or Oper2(j) <> BlankPointValue
                                 j = j + 1
                             Loop
-                            If Oper2(j) <> -9999 Then
+                            If Oper2(j) <> BlankPointValue Then
                                 x2 = j
                                 y2 = Oper2(x2)
                             End If
 
                             j = i
                             Do While j <= UBound(Oper2, 1)
-                                If Oper2(j) <> -9999 Then
+                                If Oper2(j) <> BlankPointValue Then
                                     Exit Do
                                 End If
                                 Oper2(j) = InterpolateY(x1, y1, x2, y2, j)

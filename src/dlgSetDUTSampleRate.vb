@@ -110,11 +110,11 @@ Public Class dlgSetDUTSampleRate
                 End Select
 
                 If SelectChannel = "" Then
-                    AFG.sendcmd("SOURce1:ARB:RATE " & CStr(sampRate))
+                    AFG.sendcmd("SOURce1:ARB:RATE " & sampRate)
                 Else
                     ' SelectChannel is prefixed as is, so it must carry its own trailing colon, as
                     ' the default SOURce1: does.
-                    AFG.sendcmd(SelectChannel & "ARB:RATE " & CStr(sampRate))
+                    AFG.sendcmd(SelectChannel & "ARB:RATE " & sampRate)
                 End If
 
                 Delay(300)

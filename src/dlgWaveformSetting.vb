@@ -89,7 +89,7 @@ Public Class dlgWaveformSetting
         cboWaveform.Items.Add("RS232")
         ' Setting the index fires SelectedIndexChanged, which sets up the panels and draws once
         ' before Load runs.
-        cboWaveform.SelectedIndex = 0
+        cboWaveform.SelectedIndex = WaveForms.Sine
         ' 在 InitializeComponent() 呼叫之後加入組態程式碼。
 
     End Sub

@@ -225,7 +225,7 @@ Public Class frmGDS
                     ' A raw value of ±100 maps to ±DefaultVpp, which is the full view height
                     ' (EditTop = DefaultVpp, EditHeight = 2 × DefaultVpp). For example, a raw
                     ' value of 50 becomes 0.5 × DefaultVpp.
-                    GDSWave(i) = CType(WaveInt(i), Double) / 100 * DefaultVpp
+                    GDSWave(i) = WaveInt(i) / 100 * DefaultVpp
                 Next
                 ' Diplay the period and the timebase and the sample rate
                 singleTracePeriod = GDS.GetTimebase()
@@ -236,23 +236,23 @@ Public Class frmGDS
                 ' shown as "500uS".
                 Select Case singleTracePeriod
                     Case Is < 0.000001
-                        lblDSOPeriod.Text = CType(singleTracePeriod * 1000000000, String) & "nS"
+                        lblDSOPeriod.Text = (singleTracePeriod * 1000000000) & "nS"
                     Case Is < 0.001
-                        lblDSOPeriod.Text = CType(singleTracePeriod * 1000000.0, String) & "uS"
+                        lblDSOPeriod.Text = (singleTracePeriod * 1000000.0) & "uS"
                     Case Is < 1.0
-                        lblDSOPeriod.Text = CType(singleTracePeriod * 1000.0, String) & "mS"
+                        lblDSOPeriod.Text = (singleTracePeriod * 1000.0) & "mS"
                     Case Else
-                        lblDSOPeriod.Text = CStr(singleTracePeriod) & "S"
+                        lblDSOPeriod.Text = singleTracePeriod & "S"
                 End Select
                 Select Case totalTracePeriod
                     Case Is < 0.000001
-                        lblTotalPeriod.Text = CType(totalTracePeriod * 1000000000, String) & "nS"
+                        lblTotalPeriod.Text = (totalTracePeriod * 1000000000) & "nS"
                     Case Is < 0.001
-                        lblTotalPeriod.Text = CType(totalTracePeriod * 1000000.0, String) & "uS"
+                        lblTotalPeriod.Text = (totalTracePeriod * 1000000.0) & "uS"
                     Case Is < 1.0
-                        lblTotalPeriod.Text = CType(totalTracePeriod * 1000.0, String) & "mS"
+                        lblTotalPeriod.Text = (totalTracePeriod * 1000.0) & "mS"
                     Case Else
-                        lblTotalPeriod.Text = CStr(totalTracePeriod) & "S"
+                        lblTotalPeriod.Text = totalTracePeriod & "S"
                 End Select
                 lenData = WaveInt.Length
                 ' Length is UBound + 1, so this counts every point. For example, 4000 points over
@@ -278,7 +278,7 @@ Public Class frmGDS
                 btnInsert.Enabled = False
                 lblDSOPeriod.Text = ""
             End If
-            Debug.Print(CType(GDS.GetMeasVpp(), String))
+            Debug.Print(GDS.GetMeasVpp())
         Catch ex As Exception
             MsgBox(ex.ToString)
         Finally

@@ -118,8 +118,7 @@ Partial Public Class mdiMain
                 Do While DataFile.Peek > 0 And HeaderLine < 0
                     'Input Data
                     If HeaderLine < 0 Then
-                        Dim WaveString As String = DataFile.ReadLine()
-                        Dim HeaderArray() As String = Split(WaveString, ",")
+                        Dim HeaderArray() As String = Split(DataFile.ReadLine(), ",")
                         ' Spaces are removed and case is ignored, so "Sample Rate:" and
                         ' "samplerate" match the same label. A label line without a comma throws
                         ' on index 1, and the function returns False.
@@ -167,10 +166,8 @@ Partial Public Class mdiMain
                 Do While SinDataFile.Peek > 0 And LineCounter <= UBound(PointArray)
                     'Input Data
                     If LineCounter < 0 Then
-                        Dim WaveString As String = SinDataFile.ReadLine()
-                        WaveArray = Split(WaveString, ",")
-                        Dim HeaderString As String = LCase(Trim(Replace(WaveArray(0), " ", "")))
-                        Select Case HeaderString
+                        WaveArray = Split(SinDataFile.ReadLine(), ",")
+                        Select Case LCase(Trim(Replace(WaveArray(0), " ", "")))
                             Case "start:", "start"
                                 WaveStart = Long.Parse(WaveArray(1), inStyles)
                             Case "length:", "length"
@@ -187,12 +184,10 @@ Partial Public Class mdiMain
 
                         End Select
                     ElseIf LineCounter >= 0 Then
-                        Dim WaveString As String = SinDataFile.ReadLine()
-                        WaveArray = Split(WaveString, ",")
+                        WaveArray = Split(SinDataFile.ReadLine(), ",")
                         ' Only the first field of each data line is used. NumberStyles.Any with
                         ' the current culture accepts signs, exponents and group separators.
-                        Dim PointData As Double = (Double.Parse(WaveArray(0), inStyles))
-                        PointArray(LineCounter) = PointData
+                        PointArray(LineCounter) = Double.Parse(WaveArray(0), inStyles)
                     End If
                     LineCounter = LineCounter + 1
                 Loop
@@ -267,7 +262,7 @@ Partial Public Class mdiMain
             ' whole waveform 0..EndPosition to memory address 0.
             If ActiveForm1.SelectStartX = ActiveForm1.SelectEndX Or ActiveForm1.SelectStartX > ActiveForm1.EndPosition Then
                 SendOutWaveStartPoint = 0
-                SendOutWaveStopPoint = CType(ActiveForm1.EndPosition, Long)
+                SendOutWaveStopPoint = ActiveForm1.EndPosition
 
 
                 SendToMemoryAddress = 0
@@ -279,7 +274,7 @@ Partial Public Class mdiMain
                 If ActiveForm1.SelectEndX <= ActiveForm1.EndPosition Then
                     SendOutWaveStopPoint = CType(ActiveForm1.SelectEndX, Long)
                 Else
-                    SendOutWaveStopPoint = CType(ActiveForm1.EndPosition, Long)
+                    SendOutWaveStopPoint = ActiveForm1.EndPosition
                 End If
                 SendToMemoryAddress = CType(ActiveForm1.SelectStartX, Long)
             End If

@@ -13,7 +13,7 @@ Partial Public Class mdiMain
     Private Sub GotoCursorToolStripTextBox_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles GotoCursorToolStripTextBox.KeyPress
         ' With no child window open there is no waveform to look up, so the key is ignored.
         If (ActiveMdiChild Is Nothing) Then Exit Sub
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ChrW(Keys.Enter) Then
             Call GoToolStripButton_Click(Nothing, Nothing)
         End If
     End Sub

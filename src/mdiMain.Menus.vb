@@ -84,8 +84,7 @@ Partial Public Class mdiMain
     Dim MsgString, TempString As String
     OpenFileDialog.InitialDirectory = FileFolder
     OpenFileDialog.Filter = "Curve File (*.CSV)|*.CSV"
-    Dim FileSelect As Boolean = (OpenFileDialog.ShowDialog(Me) = Windows.Forms.DialogResult.OK)
-    If FileSelect Then
+    If OpenFileDialog.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
       FileName = OpenFileDialog.FileName
       ' The remembered folder is updated as soon as a file is picked, even if reading it fails.
       FileFolder = My.Computer.FileSystem.GetParentPath(FileName)
@@ -161,8 +160,7 @@ Partial Public Class mdiMain
     SaveFileDialog.InitialDirectory = FileFolder
     SaveFileDialog.Filter = "Curve File (*.csv)|*.csv"
     SaveFileDialog.RestoreDirectory = False
-    Dim SaveOK As Boolean = (SaveFileDialog.ShowDialog(Me) = Windows.Forms.DialogResult.OK)
-    If SaveOK Then
+    If SaveFileDialog.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
       FileName = SaveFileDialog.FileName
       FileFolder = My.Computer.FileSystem.GetParentPath(FileName)
       WriteToArbFile(FileName, ActiveForm1.Pts, Start, Stop1, Length)
@@ -574,9 +572,8 @@ Partial Public Class mdiMain
     If ActiveMdiChild Is Nothing Then Exit Sub
     PrintDialog1.Document = PrintDocument1
     PrintDialog1.AllowCurrentPage = True
-    Dim d As System.Windows.Forms.DialogResult = PrintDialog1.ShowDialog()
     ' Prints only when the dialog is confirmed and the chosen printer settings are valid.
-    If d = System.Windows.Forms.DialogResult.OK And PrintDocument1.PrinterSettings.IsValid Then
+    If PrintDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK And PrintDocument1.PrinterSettings.IsValid Then
       ' The default controller of .NET; under Mono a preview leaves its own on the document.
       PrintDocument1.PrintController = New PrintControllerWithStatusDialog(New Printing.StandardPrintController)
       PrintDocument1.Print()
@@ -599,11 +596,9 @@ Partial Public Class mdiMain
         dest_width,
         dest_height)
 
-    Dim gr As Graphics = e.Graphics
-
     ' The whole bitmap into dest_rect; Mono scales the source-rectangle overload in points, not
     ' in the page's 1/100 inch.
-    gr.DrawImage(ActiveForm1.MP.Mybmp, dest_rect)
+    e.Graphics.DrawImage(ActiveForm1.MP.Mybmp, dest_rect)
 
   End Sub
   Private Sub PrintPreviewToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PrintPreviewToolStripMenuItem.Click
