@@ -47,12 +47,10 @@ Public Shared Function QueryPerformanceFrequency(ByRef X As Long) As Short
     ''' closed.
     ''' </summary>
     Public Function Connect() As Boolean
-        Dim sInput As String = ""
-        Dim temp1 As String = ""
-        Dim ErrTimes As Integer = 0, NoError As Boolean = False
+        Dim ErrTimes As Integer = 0, Retry As Boolean = False
         Dim ID As String = ""
         Do
-            NoError = False
+            Retry = False
             Try
                 If Not IsOpen Then
                     BaudRate = 115200
@@ -76,7 +74,7 @@ Public Shared Function QueryPerformanceFrequency(ByRef X As Long) As Short
                 ' Access denied is retried at most 10 times. An IOException ends the loop with ID
                 ' empty, so the method returns False. Any other exception is rethrown.
                 If ex.GetType.Name = "UnauthorizedAccessException" And ErrTimes <= 10 Then
-                    NoError = True
+                    Retry = True
 
                 ElseIf ex.GetType.Name = "IOException" Then
 
@@ -84,7 +82,7 @@ Public Shared Function QueryPerformanceFrequency(ByRef X As Long) As Short
                     Throw ex
                 End If
             End Try
-        Loop While NoError = True
+        Loop While Retry = True
         If InStr(ID, "AFG", CompareMethod.Text) Or InStr(ID, "FGX", CompareMethod.Text) Then
             Return True
         Else
@@ -98,13 +96,11 @@ Public Shared Function QueryPerformanceFrequency(ByRef X As Long) As Short
     ''' answers.
     ''' </summary>
     Public Function OpenCOM() As Boolean
-        Dim sInput As String = ""
-        Dim temp1 As String = ""
         Dim ErrTimes As Integer = 0
-        Dim NoError As Boolean = False
+        Dim Retry As Boolean = False
         Dim ID As String = ""
         Do
-            NoError = False
+            Retry = False
             Try
                 If Not IsOpen Then
                     BaudRate = 115200
@@ -124,7 +120,7 @@ Public Shared Function QueryPerformanceFrequency(ByRef X As Long) As Short
                 Debug.Print("ErrTimes=" & ErrTimes)
                 Debug.Print(ex.ToString)
                 If ex.GetType.Name = "UnauthorizedAccessException" And ErrTimes <= 10 Then
-                    NoError = True
+                    Retry = True
 
                 ElseIf ex.GetType.Name = "IOException" Then
 
@@ -132,7 +128,7 @@ Public Shared Function QueryPerformanceFrequency(ByRef X As Long) As Short
                     Throw ex
                 End If
             End Try
-        Loop While NoError = True
+        Loop While Retry = True
         If ID <> "" Then
             Return True
         Else
@@ -263,13 +259,12 @@ Public Shared Function QueryPerformanceFrequency(ByRef X As Long) As Short
     ''' Returns True whenever the command was written, even if the byte count is never reached. With
     ''' the default of 0 it waits only the first delay.
     ''' </summary>
-    Public Function SendQuery(ByVal Command As String, ByRef inbyte As Byte(), Optional ByVal Delay_mS As Long = 50, Optional ByVal BytesMustRecieve As Integer = 0, Optional ByVal TimeOut_S As Integer = 1) As Boolean
+    Public Function SendQuery(ByVal Command As String, ByRef inbyte As Byte(), Optional ByVal Delay_mS As Long = 50, Optional ByVal BytesMustReceive As Integer = 0, Optional ByVal TimeOut_S As Integer = 1) As Boolean
         Dim count As Integer = 0
         Dim Success As Boolean = False
         Dim StartTime As Long
         Dim EndTime As Long
         Dim TimeOver As Boolean = False
-        Dim ReadString As String = ""
         ' Seconds to milliseconds, to match timeGetTime, e.g. 1 becomes 1000.
         TimeOut_S = TimeOut_S * 1000
         ' The clock starts before sending, so the first delay counts toward the limit, and one
@@ -278,7 +273,7 @@ Public Shared Function QueryPerformanceFrequency(ByRef X As Long) As Short
         If SendCMD(Command) Then
             Delay(Delay_mS)
             count = BytesToRead
-            Do While count < BytesMustRecieve And Not TimeOver
+            Do While count < BytesMustReceive And Not TimeOver
                 EndTime = timeGetTime
                 If EndTime - StartTime >= TimeOut_S Then
                     TimeOver = True
@@ -339,7 +334,7 @@ Public Shared Function QueryPerformanceFrequency(ByRef X As Long) As Short
     Public Function GetIDN() As String
         Dim sInput As String = ""
         If Not IsOpen Then Throw New Exception("Serialport Closed")
-        Dim Success As Boolean = SendQuery("*IDN?", sInput, 50, vbCr, 1)
+        SendQuery("*IDN?", sInput, 50, vbCr, 1)
         Return sInput
 
     End Function

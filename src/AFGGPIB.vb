@@ -16,7 +16,7 @@ Public Class AFGGPIB
     End Structure
 
     Private IConnected As Boolean = False 'Set to True if connected, False otherwise
-    Private bnisOpen As Boolean = False
+    Private bIsOpen As Boolean = False
     Private strPortName As String = "10"
     Private PriAddress As Integer = 10
     Public mbSession As NationalInstruments.NI4882.Device
@@ -33,7 +33,7 @@ Public Class AFGGPIB
 #Region "Properties"
     Public ReadOnly Property IsOpen() As Boolean
         Get
-            Return bnisOpen
+            Return bIsOpen
         End Get
     End Property
 
@@ -62,21 +62,19 @@ Public Class AFGGPIB
 #Region "Public methods"
     Public Function Connect() As Boolean
         ' Connect to the GPIB device.
-        Dim ErrMsg As String = ""
-        Dim RpMessage As String = ""
         Dim errcount As Integer = 0
         Dim continueLoop As Boolean = False
-        Dim tmpstr As String = ""
+        Dim IDNReply As String = ""
 
         ' The loop runs a second time only after a first UnauthorizedAccessException. An
-        ' IOException ends it with tmpstr empty, so Connect returns False.
+        ' IOException ends it with IDNReply empty, so Connect returns False.
         Do
             continueLoop = False
             Try
                 Try
                     mbSession = New NationalInstruments.NI4882.Device(BoardNo, CByte(PriAddress))
 
-                    bnisOpen = True
+                    bIsOpen = True
 
                 Catch ex As InvalidCastException
                     MsgBox(ex.ToString)
@@ -92,8 +90,8 @@ Public Class AFGGPIB
                     Windows.Forms.Cursor.Current = Windows.Forms.Cursors.Default
                 End Try
                 ' If the device could not be created, the inner catches have already reported it.
-                ' bnisOpen is then False, so GetIDN throws and the outer catch rethrows.
-                tmpstr = GetIDN()
+                ' bIsOpen is then False, so GetIDN throws and the outer catch rethrows.
+                IDNReply = GetIDN()
                 Delay(100)
             Catch ex As Exception
                 errcount = errcount + 1
@@ -101,9 +99,9 @@ Public Class AFGGPIB
                     continueLoop = True
                 ElseIf (ex.GetType.Name = "IOException") Then 'Can't open port
                 Else
-                    If bnisOpen Then
+                    If bIsOpen Then
                         mbSession.Dispose()
-                        bnisOpen = False
+                        bIsOpen = False
                     End If
                     Throw ex
                 End If
@@ -114,12 +112,12 @@ Public Class AFGGPIB
         Loop While continueLoop
         ' The match is case-insensitive and can be anywhere in the *IDN? reply. Any other reply,
         ' including an empty one, disposes the session and returns False.
-        If InStr(tmpstr, "AFG", CompareMethod.Text) Or InStr(tmpstr, "FGX", CompareMethod.Text) Then
+        If InStr(IDNReply, "AFG", CompareMethod.Text) Or InStr(IDNReply, "FGX", CompareMethod.Text) Then
             Return True
         Else
-            If bnisOpen Then
+            If bIsOpen Then
                 mbSession.Dispose()
-                bnisOpen = False
+                bIsOpen = False
             End If
             Return False
         End If
@@ -137,7 +135,7 @@ Public Class AFGGPIB
                 Try
                     mbSession = New NationalInstruments.NI4882.Device(BoardNo, CByte(PriAddress))
 
-                    bnisOpen = True
+                    bIsOpen = True
 
                     Return True
                 Catch ex As InvalidCastException
@@ -160,9 +158,9 @@ Public Class AFGGPIB
                     continueLoop = True
                 ElseIf ex.GetType.Name = "IOException" Then 'Can't open port
                 Else
-                    If bnisOpen Then
+                    If bIsOpen Then
                         mbSession.Dispose()
-                        bnisOpen = False
+                        bIsOpen = False
                     End If
 
                     Throw ex
@@ -174,13 +172,13 @@ Public Class AFGGPIB
 
     Public Sub Disconnect() 'throw error
         Try
-            If bnisOpen Then
+            If bIsOpen Then
                 ' Returns the instrument to local control, then waits 100 ms before the session is
                 ' disposed.
                 SendCMD("system:local", DefaultSuffix)
                 Delay(100)
                 mbSession.Dispose()
-                bnisOpen = False
+                bIsOpen = False
             End If
 
         Catch ex As System.Exception
@@ -246,11 +244,8 @@ Public Class AFGGPIB
         End Try
     End Function
     Public Function SendCMD_Bin_Asynchronous(ByRef CommandString() As Byte) As Boolean
-        Dim tmpstring As String
         Try
             If IsOpen = True Then
-                tmpstring = ""
-
                 WriteCompleted = False
                 asyncHandle = mbSession.BeginWrite(CommandString, New AsyncCallback(AddressOf OnWriteComplete), Nothing)
 
@@ -310,7 +305,7 @@ Public Class AFGGPIB
 
     Public Function ReadIncomBytes(ByRef InByte() As Byte) As Boolean
 
-        Return ((ReadByBytes(InByte)))
+        Return ReadByBytes(InByte)
     End Function
     Public Function ReadIncomBytes(ByRef inString As String) As Boolean
         Try
@@ -334,7 +329,6 @@ Public Class AFGGPIB
         ' Send a query to the device and wait for a response.
         Dim FinishSending As Boolean = False
         Dim ReadMessage As String = ""
-        Dim flag As Boolean = False
 
         Try
 
@@ -360,10 +354,9 @@ Public Class AFGGPIB
     End Function
     Public Function GetIDN() As String
         Dim returnStr As String = ""
-        Dim result As Boolean
         ' Throws when not open. Returns an empty string if the instrument gives no reply.
-        If bnisOpen = False Then Throw New Exception("Port Closed")
-        result = SendQuery("*IDN?", returnStr, 10, vbCr, 1)
+        If bIsOpen = False Then Throw New Exception("Port Closed")
+        SendQuery("*IDN?", returnStr, 10, vbCr, 1)
         Return returnStr
     End Function
 #End Region

@@ -180,10 +180,6 @@ Public Class Form1
 
         ''Draw Background for Grid
         Dim OrgBrush As Brush = New SolidBrush(GridBackgroundColor)
-        tmpx = MP.CXtoPix(EditLeft)
-        tmpy = MP.CYtoPix(EditTop)
-        tmpx = MP.CWtoPix(EditWidth)
-        tmpy = MP.CHtoPix(EditHeight)
         MP.MyGraphic.FillRectangle(OrgBrush, MP.CXtoPix(EditLeft), MP.CYtoPix(EditTop), MP.CWtoPix(EditWidth), MP.CHtoPix(EditHeight))
 
         ''Draw Secondary Grid Lines 
@@ -494,7 +490,7 @@ Public Class Form1
             Graph2.Clear(Color.Gray)
             Graph2.DrawImage(Bmp1, 0, SelStartPix_Y - MP.CYtoPix(EditTop))
 
-            ColorB.BlendImages(Bmp2, 0, 0, Bmp2.Width, Bmp2.Height, MP.Mybmp, CInt(SelStartPix_X), MP.CYtoPix(EditTop), ColorBlending.BlendOperation.ROP_SourceAND)
+            ColorB.BlendImages(Bmp2, 0, 0, Bmp2.Width, Bmp2.Height, MP.Mybmp, SelStartPix_X, MP.CYtoPix(EditTop), ColorBlending.BlendOperation.ROP_SourceAND)
 
             DestGraphic.DrawImage(MP.Mybmp, 0, 0)
             DestGraphic.DrawImage(Bmp2, SelStartPix_X, MP.CYtoPix(EditTop))
@@ -553,10 +549,7 @@ Public Class Form1
                     For i = TmpInt To TmpPtsLen
                         Dim SubValue As Double = PtEnd - PtStart
                         Dim SumPoints As Integer = TmpPtsLen - TmpInt
-                        Dim PointValue As Double
-
-                        PointValue = (SubValue / SumPoints) * (i - TmpInt) + PtStart
-                        TmpArray(i - TmpInt) = PointValue
+                        TmpArray(i - TmpInt) = (SubValue / SumPoints) * (i - TmpInt) + PtStart
                     Next
                     InsertPosition = TmpInt
                     FillPointToWaveArray(TmpArray)
@@ -763,10 +756,7 @@ Public Class Form1
                 For i = TmpInt To PtStart
                     Dim SubValue As Double = PtdEnd - PtdStart
                     Dim SumPoints As Integer = PtStart - TmpInt
-                    Dim PointValue As Double
-
-                    PointValue = (SubValue / SumPoints) * (i - TmpInt) + PtdStart
-                    TmpArray(i - TmpInt) = PointValue
+                    TmpArray(i - TmpInt) = (SubValue / SumPoints) * (i - TmpInt) + PtdStart
                 Next
                 InsertPosition = TmpInt
                 FillPointToWaveArray(TmpArray)
@@ -1114,7 +1104,7 @@ Public Class Form1
         RedrawForm()
     End Sub
 
-#Region "PasteK Wave"
+#Region "Paste Wave"
 
     Public Sub PasteWave(ByRef SourcePts() As Double, Optional ByRef SaveUndo As Boolean = True)
         ''1.copy the from insert position  to the end of the pts() to Tmp array()
@@ -1459,13 +1449,10 @@ Public Class Form1
 
 
     Private Sub Form1_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.MouseEnter
-        Dim tmpStream As Stream, tmpStream2 As Stream
         If mdiMain.HandToolStripMenuItem.Checked Then
-            tmpStream = New MemoryStream(My.Resources.Resource1.hmove)
-            Me.Cursor = New Cursor(tmpStream)
+            Me.Cursor = New Cursor(New MemoryStream(My.Resources.Resource1.hmove))
         ElseIf (mdiMain.PenToolStripMenuItem.Checked) Or (mdiMain.LineToolStripMenuItem.Checked) Then
-            tmpStream2 = New MemoryStream(My.Resources.Resource1.pencil)
-            Me.Cursor = New Cursor(tmpStream2)
+            Me.Cursor = New Cursor(New MemoryStream(My.Resources.Resource1.pencil))
         Else
             Me.Cursor = Cursors.Default
         End If

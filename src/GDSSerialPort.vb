@@ -307,7 +307,7 @@ Public Class GDSSerialPort
         End Try
     End Function
 
-    Public Function SendQuery(ByVal Command As String, ByRef inbyte() As Byte, Optional ByVal Delay_mS As Long = 10, Optional ByVal BytesMustRecieve As Integer = 0, Optional ByVal TimeOut_S As Integer = 1) As Boolean
+    Public Function SendQuery(ByVal Command As String, ByRef inbyte() As Byte, Optional ByVal Delay_mS As Long = 10, Optional ByVal BytesMustReceive As Integer = 0, Optional ByVal TimeOut_S As Integer = 1) As Boolean
         Dim l As Integer 'Total numbers of recieved bytes
         Dim Successful As Boolean = False
         Dim StartTime As Long
@@ -324,9 +324,9 @@ Public Class GDSSerialPort
         If SendCMD(Command) Then
             Delay(Delay_mS)
             l = SerialPort1.BytesToRead
-            ' With the default BytesMustRecieve of 0 the loop never runs and only what arrived
+            ' With the default BytesMustReceive of 0 the loop never runs and only what arrived
             ' after the first delay is read.
-            Do Until (l >= BytesMustRecieve) Or (SelfCauseTimeOut = True)
+            Do Until (l >= BytesMustReceive) Or (SelfCauseTimeOut = True)
                 If (timeGetTime - StartTime >= TimeOut_S) Then SelfCauseTimeOut = True Else SelfCauseTimeOut = False
                 Delay(Delay_mS)
                 l = SerialPort1.BytesToRead

@@ -692,7 +692,7 @@ Module Module1
             ' Held as Integer so sums such as MaxC + MinC (up to 510) do not overflow Byte.
             Dim MaxC As Integer = Math.Max(Math.Max(R, G), B)
             Dim MinC As Integer = Math.Min(Math.Min(R, G), B)
-            Dim DeltaC As Single, RC As Single, BC As Single, GC As Single
+            Dim RC As Single, BC As Single, GC As Single
 
             ' Lightness scaled to 0..360, with 255 (half of 510) added to round. Example: white
             ' gives (510 * 360 + 255) / 510 = 360.5, which is stored in the Short as 360.

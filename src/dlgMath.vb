@@ -138,7 +138,7 @@ Public Class dlgMath
     End Sub
 
     Private Sub dlgMath_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
-        Dim i As Integer, Vpp As Double, Offset As Double, Zoom As Double, tmp As Double, tmp2 As Double
+        Dim i As Integer, Offset As Double, Zoom As Double, tmp As Double, tmp2 As Double
 
         'create wave grapic
         Oper1Graphic = picOper1.CreateGraphics()

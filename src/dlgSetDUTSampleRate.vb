@@ -87,7 +87,6 @@ Public Class dlgSetDUTSampleRate
     Private Sub SetRate()
 
         Dim errstr As String = ""
-        Dim rateStr As String
         Dim sampRate As Double
 
         Try

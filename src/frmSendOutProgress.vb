@@ -47,7 +47,7 @@ Public Class frmSendOutProgress
         Me.Close()
     End Sub
 
-    Private Sub btnInterrupt_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnInterrupt.Click
+    Private Sub btnInterrupt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnInterrupt.Click
 
         ' The serial/USB packet loop and the GPIB wait loop poll this flag. Setting CountDown to 0
         ' ends the wait after sending.
@@ -88,7 +88,7 @@ Public Class frmSendOutProgress
     ''' </summary>
     Private Sub frmSendOutProgress_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        Dim uLanguage As String = ""
+        Dim InterfaceName As String = ""
 
         Dim ImportSendText As String
         Dim ImportReadText As String
@@ -112,9 +112,9 @@ Public Class frmSendOutProgress
 
         Select Case UCase(SelectedInterface)
             Case "GPIB"
-                uLanguage = "GPIB"
+                InterfaceName = "GPIB"
             Case Else
-                uLanguage = "RS232/USB"
+                InterfaceName = "RS232/USB"
         End Select
 
 
@@ -130,7 +130,7 @@ Public Class frmSendOutProgress
         If isSendOut = True Then
             panelSend.Visible = True
             panelImport.Visible = False
-            Me.Text = ImportSendText & uLanguage & ")"
+            Me.Text = ImportSendText & InterfaceName & ")"
             ' The range and memory address that the File menu chose for this send. The length and
             ' start of an earlier send are cleared first, since their handlers keep the sum within
             ' DefaultPoints, which a model change may have lowered.
@@ -143,7 +143,7 @@ Public Class frmSendOutProgress
         Else
             panelSend.Visible = False
             panelImport.Visible = True
-            Me.Text = ImportReadText & uLanguage & ")"
+            Me.Text = ImportReadText & InterfaceName & ")"
         End If
 
         btnCancel.Enabled = True
@@ -235,7 +235,7 @@ Public Class frmSendOutProgress
     ''' a message box, not thrown.
     ''' </summary>
     Public Sub SendWaveTo3000AFG_USB_SingleTime(ByRef WaveData() As Double, ByVal StartPoint As Long, ByVal StopPoint As Long, Optional ByVal StartMemoryAddress As Long = 0)
-        Dim ConnectFail As Boolean
+        Dim ConnectOK As Boolean
         Dim msg As String
         Dim currentCursor = Me.Cursor
         Dim k As Long
@@ -245,11 +245,10 @@ Public Class frmSendOutProgress
         Dim CommandString1 As String = ""
         Dim TotalPoints As Long = 0
 
-        ConnectFail = False
+        ConnectOK = False
         WaveLength = StopPoint - StartPoint + 1
         Try
             Dim starttime As Long
-            Dim endtime As Long
             Dim msg3 As String
             Dim actionBar As Long
             Dim SendTimeSpend As Integer
@@ -275,9 +274,8 @@ Public Class frmSendOutProgress
             Windows.Forms.Application.DoEvents()
 
             i = 0
-            ' ConnectFail ends True when connect succeeded. There are up to 5 attempts, with a 100
-            ' ms pause after an exception.
-            Do Until ConnectFail Or i >= 5
+            ' There are up to 5 attempts, with a 100 ms pause after an exception.
+            Do Until ConnectOK Or i >= 5
                 Try
                     Select Case SelectedInterface
                         Case "GPIB"
@@ -296,13 +294,13 @@ Public Class frmSendOutProgress
 
 
                     If AFG.connect Then
-                        ConnectFail = True
+                        ConnectOK = True
                     Else
-                        ConnectFail = False
+                        ConnectOK = False
                         i = i + 1
                     End If
                 Catch ex As Exception
-                    ConnectFail = False
+                    ConnectOK = False
                     AFG.Dispose()
                     Delay(100)
                     i = i + 1
@@ -311,7 +309,7 @@ Public Class frmSendOutProgress
 
             starttime = timeGetTime()
 
-            If ConnectFail Then
+            If ConnectOK Then
 
                 i = 0
                 ' The bound is a floating-point quotient, so one extra pass happens when
@@ -506,28 +504,21 @@ Public Class frmSendOutProgress
     ''' ASCII send: writes each section as a comma list, pausing 200 ms after each.
     ''' </summary>
     Public Sub SendWaveToAFG_USB_SingleTime(ByRef WaveData() As Double, ByVal StartPoint As Long, ByVal StopPoint As Long, Optional ByVal StartMemoryAddress As Long = 0)
-        Dim ConnectFail As Boolean
+        Dim ConnectOK As Boolean
         Dim msg As String
         Dim currentCursor = Me.Cursor
         Dim i As Long
         Dim j As Long
-        Dim k As Long
         Dim CommandString1 As String = ""
         Dim TotalPoints As Long = 0
         Dim sdata As String = ""
         Dim Progress As Double = 0
 
-        ConnectFail = False
+        ConnectOK = False
         WaveLength = StopPoint - StartPoint + 1
         Try
             Dim starttime As Long
-            Dim endtime As Long
             Dim msg3 As String
-            Dim actionBar As Integer
-            Dim SendTimeSpend As Integer
-            Dim SendTimeSpend1 As Integer
-            Dim BytesSent As Integer
-            Dim BytesPerPacket As Integer
             Dim SectionIndex As Long
 
             InterruptSend = False
@@ -548,20 +539,20 @@ Public Class frmSendOutProgress
             Windows.Forms.Application.DoEvents()
 
             i = 0
-            Do Until ConnectFail Or i >= 5
+            Do Until ConnectOK Or i >= 5
                 Try
 
                     CountInitVal = 1
                     ' Uses the current AFG object, created in Load, without making an
                     ' interface-specific one. This method never disconnects; FormClosed does.
                     If AFG.connect Then
-                        ConnectFail = True
+                        ConnectOK = True
                     Else
-                        ConnectFail = False
+                        ConnectOK = False
                         i = i + 1
                     End If
                 Catch ex As Exception
-                    ConnectFail = False
+                    ConnectOK = False
                     AFG.Dispose()
                     ' The next attempt takes a new port object, as Load makes it.
                     AFG = New AFGCOM
@@ -573,7 +564,7 @@ Public Class frmSendOutProgress
 
             starttime = timeGetTime()
 
-            If ConnectFail Then
+            If ConnectOK Then
 
                 SectionIndex = 0
                 Do Until SectionIndex > WaveLength / SectionLength
@@ -654,25 +645,23 @@ Public Class frmSendOutProgress
     ''' </summary>
     Public Sub ReadWaveFromAFG(ByRef WaveData() As Double, ByVal StartPoint As Long, ByVal WaveLength As Long, Optional ByVal SectionLength As Long = 1048576)
 
-        Dim ConnectFail As Boolean
+        Dim ConnectOK As Boolean
         Dim msg As String
         Dim currentCursor = Me.Cursor
 
-        Dim j As Integer
         Dim i As Long
         Dim k As Long
         Dim m As Double
-        Dim NoError As Boolean
         Dim CommandString1 As String = ""
         Dim TotalPoints As Long = 0
         Dim sdata As String = ""
         Dim Readbyte() As Byte = Nothing
         Dim ReaderByte() As Byte
 
-        ConnectFail = False
+        ConnectOK = False
 
 
-        Dim ImportTransferSize As Long
+        Dim SectionAddress As Long
         Dim SectionCount As Integer
         Dim PointsToUpload As Long
         Dim LastByteAccessed As Long
@@ -716,20 +705,20 @@ Public Class frmSendOutProgress
             Windows.Forms.Application.DoEvents()
 
             i = 0
-            Do Until ConnectFail Or i >= 5
+            Do Until ConnectOK Or i >= 5
                 CountInitVal = 1
                 Try
 
 
                     If AFG.opencom Then
-                        ConnectFail = True
+                        ConnectOK = True
                     Else
-                        ConnectFail = False
+                        ConnectOK = False
                         i = i + 1
                     End If
                 Catch ex As Exception
 
-                    ConnectFail = False
+                    ConnectOK = False
                     AFG = Nothing
                     Delay(100)
                     i = i + 1
@@ -738,16 +727,15 @@ Public Class frmSendOutProgress
                 End Try
             Loop
 
-            If ConnectFail Then
+            If ConnectOK Then
                 Dim DisplayMsg As String
                 Dim TimeNotSpent As Integer = 10000
 
                 Dim StartTime As Long
-                Dim EndTime As Long
 
                 TotalTimeSpent = timeGetTime()
 
-                ImportTransferSize = ImportStart
+                SectionAddress = ImportStart
 
                 ReadCompleted = False
 
@@ -756,7 +744,7 @@ Public Class frmSendOutProgress
 
                     ' Section addresses start from the ImportStart field, which btnImport_Click
                     ' sets, not from the StartPoint argument.
-                    ImportTransferSize = ImportStart + (k - 1) * SectionLength
+                    SectionAddress = ImportStart + (k - 1) * SectionLength
                     If k < SectionCount Then
                         PointsToUpload = SectionLength
                     Else
@@ -767,7 +755,7 @@ Public Class frmSendOutProgress
                         End If
                     End If
 
-                    AFG.SendCMD(SelectChannel & "DATA:READ " & ImportTransferSize & "," & PointsToUpload, vbCrLf)
+                    AFG.SendCMD(SelectChannel & "DATA:READ " & SectionAddress & "," & PointsToUpload, vbCrLf)
                     AFG.delay(300)
 
                     ReadCompleted = False
