@@ -293,7 +293,6 @@ Public Shared Function QueryPerformanceFrequency(ByRef X As Long) As Short
 
 
     Public Function SendQuery(ByVal Command As String, ByRef inString As String, Optional ByVal Delay_mS As Long = 50, Optional ByVal EOFChar As Char = ControlChars.Cr, Optional ByVal TimeOut_S As Integer = 1) As Boolean
-        Dim count As Integer = 0
         Dim Success As Boolean = False
         Dim StartTime, EndTime As Long
         Dim TimeOver As Boolean = False

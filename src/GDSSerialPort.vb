@@ -48,8 +48,8 @@ Public Class GDSSerialPort
         '-----------------------
         '初始化ARB
         '-----------------------
-        Dim IDNData As String = ""
-        Dim k As String = ""
+        Dim Manufacturer As String = ""
+        Dim FirmwareVer As String = ""
         Dim ErrCounter As Integer = 0
         Dim TryConnect As Boolean = False
 
@@ -67,7 +67,7 @@ Public Class GDSSerialPort
                     Delay(200)
                     SerialPort1.Open()
                     Delay(200)
-                    GetDUTID(IDNData, IModel, ISerialNumber, k)
+                    GetDUTID(Manufacturer, IModel, ISerialNumber, FirmwareVer)
                     IModel = Trim(IModel)
                     ISerialNumber = Trim(ISerialNumber)
                     ' An empty model means the *IDN? reply was empty or had fewer than four comma
@@ -309,7 +309,6 @@ Public Class GDSSerialPort
 
     Public Function SendQuery(ByVal Command As String, ByRef inbyte() As Byte, Optional ByVal Delay_mS As Long = 10, Optional ByVal BytesMustReceive As Integer = 0, Optional ByVal TimeOut_S As Integer = 1) As Boolean
         Dim l As Integer 'Total numbers of recieved bytes
-        Dim Successful As Boolean = False
         Dim StartTime As Long
         Dim SelfCauseTimeOut As Boolean = False 'Timeout flag, in case of isn't stop recieving bytes
 
@@ -392,7 +391,7 @@ Public Class GDSSerialPort
         ' The query result is ignored; whatever text arrived is returned, possibly empty.
         If Not SerialPort1.IsOpen Then Throw New Exception("Serialport Closed")
 
-        Dim s As Boolean = SendQuery("*IDN?", Inputstr)
+        SendQuery("*IDN?", Inputstr)
 
 
         Return Inputstr
@@ -403,11 +402,10 @@ Public Class GDSSerialPort
         '         MCS-9840,D302152,V1.01
         'KEITHLEY INSTRUMENTS  MODEL 2430  4146370  A04
         Dim s As String = ""
-        Dim Done As Boolean
         Dim sarr() As String
 
         If Not SerialPort1.IsOpen Then Throw New Exception("Serialport Closed")
-        Done = SendQuery("*IDN?", s, 200)
+        SendQuery("*IDN?", s, 200)
         sarr = Split(s, ",")
         ' Fewer than four comma-separated fields clears all four outputs.
         If Not sarr Is Nothing AndAlso UBound(sarr) >= 3 Then
@@ -502,7 +500,7 @@ Public Class GDSSerialPort
         If Not SerialPort1.IsOpen Then Throw New Exception("Serialport Closed")
         Try
 
-            Dim ClearBufferInput As String = SerialPort1.ReadExisting()
+            SerialPort1.ReadExisting()
             ' No reply is read here; pending input is only discarded beforehand.
             SerialPort1.Write("MEASure:SOURce " & CH.ToString & vbCrLf)
             System.Windows.Forms.Application.DoEvents()
@@ -514,16 +512,16 @@ Public Class GDSSerialPort
     End Sub
     Public Sub ReadWave(ByRef WaveData() As Integer, ByRef SampleRate As Single, Optional ByVal CH As Integer = 1)
         Dim HeaderLength As Integer
-        Dim xx As Integer
+        Dim LengthDigits As Integer
         Dim Temp(1) As Byte
-        Dim Temp2() As Byte
+        Dim RateBytes() As Byte
         Dim StartTime As Long
         Dim Length As Integer
         Dim tmp As String
         Dim k As Integer
         Dim SelfCauseTimeOut As Boolean = False 'Timeout flag, in case of isn't stop recieving bytes
 
-        Temp2 = New Byte(3) {}
+        RateBytes = New Byte(3) {}
         Length = 0
         tmp = ""
         ' Nothing of an earlier capture is parsed again.
@@ -570,14 +568,14 @@ Public Class GDSSerialPort
                     ' i is 0 only on the first chunk, so the header is parsed once and must arrive
                     ' whole in that first chunk.
                     If i = 0 Then
-                        xx = Val(Chr(ClearBuffer(1)))
-                        ' The reply starts with "#", one digit xx, then xx length digits; Length
-                        ' counts eight non-sample bytes, the first four holding the sample rate,
-                        ' so samples begin at HeaderLength = 2 + xx + 8. Example: "#42008" gives
-                        ' xx = 4, Length = 2008, 1000 points, HeaderLength 14 and a 2014-byte
-                        ' buffer.
-                        HeaderLength = 2 + xx + 4 + 1 + 3
-                        For k = 2 To xx + 2 - 1
+                        LengthDigits = Val(Chr(ClearBuffer(1)))
+                        ' The reply starts with "#", one digit LengthDigits, then LengthDigits
+                        ' length digits; Length counts eight non-sample bytes, the first four
+                        ' holding the sample rate, so samples begin at HeaderLength = 2 +
+                        ' LengthDigits + 8. Example: "#42008" gives LengthDigits = 4, Length =
+                        ' 2008, 1000 points, HeaderLength 14 and a 2014-byte buffer.
+                        HeaderLength = 2 + LengthDigits + 4 + 1 + 3
+                        For k = 2 To LengthDigits + 2 - 1
                             tmp = tmp & Chr(ClearBuffer(k))
                         Next
                         Length = Val(tmp)
@@ -618,19 +616,19 @@ Public Class GDSSerialPort
                 RawData((k - HeaderLength) / 2) = BitConverter.ToInt16(Temp, 0)
             Next
 
-            Dim k5 As Integer = 2 + xx
-            Dim k6 As Integer = k5 + 3
+            Dim RateFirst As Integer = 2 + LengthDigits
+            Dim RateLast As Integer = RateFirst + 3
 
-            ' The four sample-rate bytes follow the length digits high byte first; filling Temp2
-            ' backwards turns them into a little-endian Single.
-            For k = k5 To k6
-                Temp2(k6 - k) = RdByte(k)
+            ' The four sample-rate bytes follow the length digits high byte first; filling
+            ' RateBytes backwards turns them into a little-endian Single.
+            For k = RateFirst To RateLast
+                RateBytes(RateLast - k) = RdByte(k)
             Next
             ReDim WaveData(TPointCount - 1)
             If Not WaveData Is Nothing Then
                 GetDisplayPoints(WaveData)
             End If
-            SampleRate = BitConverter.ToSingle(Temp2, 0)
+            SampleRate = BitConverter.ToSingle(RateBytes, 0)
 
         Catch ex As Exception
             ' Errors whose message contains this text are dropped silently; all others go to a

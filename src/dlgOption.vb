@@ -50,10 +50,7 @@ Public Class dlgOption
    End Sub
 
    Private Sub dlgOption_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
-      Dim USBDescriptStr As String = "GPIB?*INSTR"
       Dim I As Integer
-      Dim Changed As Boolean = False
-      Dim APPFlag As Boolean = False
 
       cboGPIBDescript.Items.Clear()
       For I = 1 To 31

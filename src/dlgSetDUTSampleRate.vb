@@ -86,7 +86,6 @@ Public Class dlgSetDUTSampleRate
 
     Private Sub SetRate()
 
-        Dim errstr As String = ""
         Dim sampRate As Double
 
         Try
@@ -136,7 +135,6 @@ Public Class dlgSetDUTSampleRate
 
     Private Sub dlgSetDUTSampleRate_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
 
-        Dim errstr As String = ""
         Try
             ' Connecting in Shown keeps the dialog visible while the connection attempt blocks.
             Connect()

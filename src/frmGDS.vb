@@ -57,7 +57,7 @@ Public Class frmGDS
         picWave.Location = New Point(0, 0)
         Me.MdiParent = mdiMain
         Me.WindowState = FormWindowState.Maximized
-        GDS.ProductSeries = 1
+        GDS.ProductSeries = GDSSerialPort.SeriesName.GDS2000
         chkConnect.ForeColor = Color.Blue
         btnCapture.Enabled = False
         btnInsert.Enabled = False

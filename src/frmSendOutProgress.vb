@@ -509,7 +509,6 @@ Public Class frmSendOutProgress
         Dim currentCursor = Me.Cursor
         Dim i As Long
         Dim j As Long
-        Dim CommandString1 As String = ""
         Dim TotalPoints As Long = 0
         Dim sdata As String = ""
         Dim Progress As Double = 0
@@ -652,9 +651,6 @@ Public Class frmSendOutProgress
         Dim i As Long
         Dim k As Long
         Dim m As Double
-        Dim CommandString1 As String = ""
-        Dim TotalPoints As Long = 0
-        Dim sdata As String = ""
         Dim Readbyte() As Byte = Nothing
         Dim ReaderByte() As Byte
 
@@ -912,7 +908,6 @@ Public Class frmSendOutProgress
             ' DoEvents so the callback can be delivered on this thread.
             AFG.mbSession.SynchronizeCallbacks = True
 
-            Dim msg As String = ""
 
             WriteCompleted = False
             asyncHandle = AFG.mbSession.BeginWrite(CommandString, New AsyncCallback(AddressOf OnWriteComplete), Nothing)

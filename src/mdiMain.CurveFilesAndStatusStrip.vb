@@ -104,7 +104,6 @@ Partial Public Class mdiMain
     Private Function ReadArbFile(ByVal FileName As String, ByRef PointArray() As Double) As Boolean
         Dim DataFile As IO.StreamReader = Nothing
         Dim SinDataFile As IO.StreamReader = Nothing
-        Dim IgnoreOneLine As Boolean = False
         Dim ArbHeaderOK As Boolean = False
         Dim ArbSampleRateOK As Boolean = False
         Dim inStyles As NumberStyles = NumberStyles.Any
