@@ -138,7 +138,7 @@ Public Class dlgMath
     End Sub
 
     Private Sub dlgMath_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
-        Dim i As Integer, Offset As Double, Zoom As Double, tmp As Double, tmp2 As Double
+        Dim i As Integer, Offset As Double, Zoom As Double, MaxV As Double, MinV As Double
 
         'create wave grapic
         Oper1Graphic = picOper1.CreateGraphics()
@@ -187,18 +187,18 @@ Public Class dlgMath
                 ' Maps the result's min..max onto ±DefaultVpp. Example: max 3 and min -1 give
                 ' Offset 1 and Zoom = 2*DefaultVpp/4, so 3 becomes +DefaultVpp and -1 becomes
                 ' -DefaultVpp.
-                tmp = OperResult(0)
-                tmp2 = OperResult(0)
+                MaxV = OperResult(0)
+                MinV = OperResult(0)
                 For i = 0 To UBound(OperResult, 1)
-                    If OperResult(i) > tmp Then
-                        tmp = OperResult(i)
-                    ElseIf OperResult(i) < tmp2 Then
-                        tmp2 = OperResult(i)
+                    If OperResult(i) > MaxV Then
+                        MaxV = OperResult(i)
+                    ElseIf OperResult(i) < MinV Then
+                        MinV = OperResult(i)
                     End If
                 Next
                 ' A flat result has no range to fit and becomes 0.
-                If tmp > tmp2 Then Zoom = (DefaultVpp * 2) / (tmp - tmp2)
-                Offset = (tmp + tmp2) / 2
+                If MaxV > MinV Then Zoom = (DefaultVpp * 2) / (MaxV - MinV)
+                Offset = (MaxV + MinV) / 2
 
                 For i = 0 To UBound(OperResult, 1)
                     OperResult(i) = (OperResult(i) - Offset) * Zoom
@@ -355,19 +355,18 @@ Public Class dlgMath
     ''' been chosen.
     ''' </summary>
     Private Sub Oper2MathSize()
-        Dim StartPosition As Integer
-        Dim EndPosition As Integer
+        Dim Oper1Bound As Integer
+        Dim Oper2Bound As Integer
 
         If Oper2Temp Is Nothing Then Exit Sub
-        ' Both values are upper bounds (point count minus one), not positions.
-        StartPosition = UBound(Oper1, 1)
-        EndPosition = UBound(Oper2, 1)
+        Oper1Bound = UBound(Oper1, 1)
+        Oper2Bound = UBound(Oper2, 1)
 
         Try
-            If chkMathSize.Checked = True And StartPosition <> EndPosition Then
+            If chkMathSize.Checked = True And Oper1Bound <> Oper2Bound Then
                 'erea math size of Oper2 to Oper1
                 Dim i As Integer, j As Integer, PtsRate As Double, x1 As Double, y1 As Double, x2 As Double, y2 As Double
-                ReDim Oper2(StartPosition)
+                ReDim Oper2(Oper1Bound)
                 For i = 0 To UBound(Oper2, 1)
                     ' -9999 marks slots not yet filled. It lies outside the ±DefaultVpp range, so
                     ' a real sample of exactly -9999 would be taken as empty.
@@ -375,11 +374,11 @@ Public Class dlgMath
                 Next
 
                 'START CALC---------------------------------------------------------
-                If EndPosition < StartPosition Then
+                If Oper2Bound < Oper1Bound Then
                     ' A single point holds its value to the last slot.
-                    If EndPosition = 0 Then Oper2(StartPosition) = Oper2Temp(0)
+                    If Oper2Bound = 0 Then Oper2(Oper1Bound) = Oper2Temp(0)
                     'get point rate
-                    PtsRate = (StartPosition + 1) / (EndPosition + 1)
+                    PtsRate = (Oper1Bound + 1) / (Oper2Bound + 1)
 
                     For i = 0 To UBound(Oper2Temp, 1)
                         ' Spreads source samples over the larger array. The Double index rounds to
@@ -442,9 +441,9 @@ Public Class dlgMath
                     Loop
                 Else
                     'The Oper2 is bigger then Oper1
-                    PtsRate = (EndPosition + 1) / (StartPosition + 1)
+                    PtsRate = (Oper2Bound + 1) / (Oper1Bound + 1)
 
-                    For i = 0 To StartPosition
+                    For i = 0 To Oper1Bound
                         Oper2(i) = Oper2Temp(i * PtsRate)
                     Next
                 End If

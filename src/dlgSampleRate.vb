@@ -7,7 +7,6 @@ Option Infer Off
 ''' the length in settings.
 ''' </summary>
 Public Class dlgSampleRate
-    Private afgvalue As Integer
     Private SampleRate As Double
 
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
@@ -126,8 +125,7 @@ Public Class dlgSampleRate
 
     Private Sub nupdnHLength_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles nupdnHLength.ValueChanged
         ' A selectvalue of 1 marks the models limited to 4096 points.
-        afgvalue = afgselectvalue.selectvalue
-        Select Case afgvalue
+        Select Case afgselectvalue.selectvalue
             Case 1
                 If Me.nupdnHLength.Value > 4096 Then
                     Me.nupdnHLength.Value = 4096

@@ -11,7 +11,7 @@ Partial Public Class mdiMain
     ''' Shared handler for the waveform math menu items. Each item except Expand to Fit opens
     ''' dlgMath with its operation preselected.
     ''' </summary>
-    Private Sub AddToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddToolStripMenuItem.Click, _
+    Private Sub MathToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddToolStripMenuItem.Click, _
     SubtractToolStripMenuItem.Click, MultiplyToolStripMenuItem.Click, AbsoluteToolStripMenuItem.Click, InvertToolStripMenuItem.Click, _
     MirrorToolStripMenuItem.Click, ExpandToFitToolStripMenuItem.Click
 
