@@ -162,7 +162,7 @@ Public Class frmSendOutProgress
 
 
         AFG = New AFGCOM
-        AFG.PortName = Module2.AFGCOMPortName
+        AFG.PortName = Globals.AFGCOMPortName
 
         lblProgressMsg.Text = ""
         lblReadProgress.Text = ""
@@ -280,13 +280,13 @@ Public Class frmSendOutProgress
                     Select Case SelectedInterface
                         Case "GPIB"
                             AFG = New AFGGPIB
-                            AFG.primaryaddress = Module2.AFGGPIBDescript
+                            AFG.primaryaddress = Globals.AFGGPIBDescript
                             CountInitVal = 1
 
                         Case Else
 
                             AFG = New AFGCOM
-                            AFG.PortName = Module2.AFGCOMPortName
+                            AFG.PortName = Globals.AFGCOMPortName
 
                             CountInitVal = 1
 
@@ -555,7 +555,7 @@ Public Class frmSendOutProgress
                     AFG.Dispose()
                     ' The next attempt takes a new port object, as Load makes it.
                     AFG = New AFGCOM
-                    AFG.PortName = Module2.AFGCOMPortName
+                    AFG.PortName = Globals.AFGCOMPortName
                     Delay(100)
                     i = i + 1
                 End Try

@@ -3,7 +3,7 @@ Option Compare Text
 Imports NationalInstruments.NI4882
 Imports System.IO.Ports
 
-Module Module2
+Module Globals
 
     Public ActiveForm1 As Form1
     ' Generic variable definition to note to the program that the user

@@ -3,7 +3,7 @@ Option Compare Text
 Imports System.Drawing.Imaging
 Imports System.Runtime.InteropServices
 
-Module Module1
+Module ImageBlending
 
     ''' <summary>
     ''' Applies one BlendOperation to a rectangle of a destination image, in place. It reads a
